@@ -22,6 +22,19 @@ Public Class ChartGroup
     Dim dtSetG1 As New DataSet("g1")
     Dim dtSetG2 As New DataSet("g2")
 
+    ''' <summary>The program's FileType codes of the database kinds; odbcPostgr (40) is the ODBC one.</summary>
+    Private Enum Odbc
+        Access = 0
+        Excel = 1
+        odbcMySQL41 = 20
+        odbcMySQL5 = 21
+        odbcSqlServer05 = 30
+        odbcPostgr = 40
+        Npgsql = 41
+        FileMaker9 = 50
+        FileMaker10 = 51
+    End Enum
+
 
     Private Sub ChartGroup_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 

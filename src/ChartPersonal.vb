@@ -9,6 +9,19 @@ Public Class ChartPersonal
     Dim dtSetP As DataSet = New DataSet("Personal")
     Dim dtSetP2 As DataSet = New DataSet("Personal2")
 
+    ''' <summary>The program's FileType codes of the database kinds; DB2 (40) is the ODBC one.</summary>
+    Private Enum cn
+        Access = 0
+        Access2007 = 1
+        SQLServer = 20
+        MySQL = 21
+        Oracle = 30
+        DB2 = 40
+        DB2OleDb = 41
+        PostgreSQL = 50
+        Firebird = 51
+    End Enum
+
     ''' <summary>
     ''' Charts the customer's average R, F and M scores for each analysis date, each rounded to 3
     ''' places.

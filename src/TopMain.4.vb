@@ -305,6 +305,11 @@ Partial Friend Class TopMain
 
     End Sub
 
+    '終了
+    Private Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
+        Me.Close()
+    End Sub
+
     'メイン画面をすべてクリアする
     Public Sub mnuTargetAllClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTargetAllClear.Click
         Call TopMainAllClear()

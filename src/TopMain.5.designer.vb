@@ -402,7 +402,7 @@ Partial Class TopMain
 		Me.mnuRegClear.Name = "mnuRegClear"
 		Me.mnuRegClear.Size = New System.Drawing.Size(178, 22)
 		Me.mnuRegClear.Text = "登録情報クリア(&C)"
-		Me.mnuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelpTopic, Me.mnuSupport, Me.mnuVersion, Me.mnuPelvolor})
+		Me.mnuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelpTopic, Me.mnuSupport, Me.mnuVersion, Me.mnuNewsbit})
 		Me.mnuHelp.Name = "mnuHelp"
 		Me.mnuHelp.Size = New System.Drawing.Size(75, 22)
 		Me.mnuHelp.Text = "ヘルプ(&H)"
@@ -415,9 +415,9 @@ Partial Class TopMain
 		Me.mnuVersion.Name = "mnuVersion"
 		Me.mnuVersion.Size = New System.Drawing.Size(230, 22)
 		Me.mnuVersion.Text = "バージョン情報(&V)"
-		Me.mnuPelvolor.Name = "mnuPelvolor"
-		Me.mnuPelvolor.Size = New System.Drawing.Size(230, 22)
-		Me.mnuPelvolor.Text = "サンプルソフト株式会社(&W)"
+		Me.mnuNewsbit.Name = "mnuNewsbit"
+		Me.mnuNewsbit.Size = New System.Drawing.Size(230, 22)
+		Me.mnuNewsbit.Text = "サンプルソフト株式会社(&W)"
 		Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.SelectRule, Me.ToolStripSeparator1, Me.ToolStripButton1, Me.ToolStripSeparator9, Me.ToolStripButton8, Me.ToolStripSeparator2, Me.ToolStripButton2, Me.ToolStripSeparator3, Me.ToolStripButton3, Me.ToolStripSeparator4, Me.ToolStripButton4, Me.ToolStripSeparator5, Me.ToolStripButton5, Me.ToolStripSeparator6, Me.ToolStripButton6, Me.ToolStripSeparator7, Me.ToolStripButton7, Me.ToolStripSeparator8})
 		Me.ToolStrip1.Location = New System.Drawing.Point(0, 26)
 		Me.ToolStrip1.Name = "ToolStrip1"
