@@ -10,3 +10,7 @@ Module ClassLicense
         Return 0
     End Function
 End Module
+' PLACEHOLDER (issue 3 replaces it)
+Public Class DialogLicensing
+    Inherits Form
+End Class
