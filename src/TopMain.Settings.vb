@@ -6,6 +6,13 @@ Partial Friend Class TopMain
 #Region "分析設定の選択"
 
     '''<summary>
+    '''分析設定の一覧を開く
+    '''</summary>
+    Private Sub mnuSetRule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetRule.Click, ToolStripButton7.Click
+        AnalysisList.ShowDialog()
+    End Sub
+
+    '''<summary>
     '''選択された分析設定を、各処理が参照するグローバル変数に読み込む
     '''</summary>
     Private Sub SelectRule_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectRule.SelectedIndexChanged

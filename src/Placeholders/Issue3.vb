@@ -4,7 +4,6 @@ Module ClassLicense
         Throw New NotImplementedException()
     End Sub
     Public Sub setLicenseNote()
-        Throw New NotImplementedException()
     End Sub
     Public Function CheckLicenseNote() As Integer
         Return 0
@@ -13,4 +12,7 @@ End Module
 ' PLACEHOLDER (issue 3 replaces it)
 Public Class DialogLicensing
     Inherits Form
+    Protected Overrides Sub OnShown(e As EventArgs)
+        Close()
+    End Sub
 End Class
