@@ -15,10 +15,10 @@ Public Class DialogTrial
 
     Private Sub OrderButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderButton.Click
         ' Same address as the OrderURL label text; keep them in sync.
-        System.Diagnostics.Process.Start("http://www.vendorshop.example/software/order.html")
+        OpenURL("http://www.vendorshop.example/software/order.html")
     End Sub
 
     Private Sub OrderURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderURL.Click
-        System.Diagnostics.Process.Start("http://www.vendorshop.example/software/order.html")
+        OpenURL("http://www.vendorshop.example/software/order.html")
     End Sub
 End Class

@@ -27,12 +27,12 @@ Public Class DialogTrialEnd
     Private Sub OrderButton_Click(sender As Object, e As EventArgs) Handles OrderButton.Click
 
         ' ブラウザで注文フォームに接続(2014/02/01)
-        Process.Start("http://www.order.example/software/order.html")
+        OpenURL("http://www.order.example/software/order.html")
     End Sub
 
     Private Sub OrderURL_Click(sender As Object, e As EventArgs) Handles OrderURL.Click
 
         ' ブラウザで注文フォームに接続(2014/02/01)
-        Process.Start("http://www.order.example/software/order.html")
+        OpenURL("http://www.order.example/software/order.html")
     End Sub
 End Class

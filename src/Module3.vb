@@ -1,6 +1,18 @@
 Module Module3
 
     ''' <summary>
+    ''' ブラウザでURLを開く。Mono 6.8 のシェル実行は、URLをプログラムとして探して見つからないと、
+    ''' xdg-open を見つけてもそれを起動せずに失敗を返す。そのときは xdg-open に直接渡す。
+    ''' </summary>
+    Public Sub OpenURL(ByVal url As String)
+        Try
+            System.Diagnostics.Process.Start(url)
+        Catch ex As System.ComponentModel.Win32Exception When Type.GetType("Mono.Runtime") IsNot Nothing
+            System.Diagnostics.Process.Start("xdg-open", """" & url & """")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Writes table DataMember of DataSource to DataTarget as CSV: a header of column names, then
     ''' one line per row, with fields joined by commas and each line ended by CRLF. Values are
     ''' written without quoting. An unknown DataMember yields Nothing, and the loop then fails with
