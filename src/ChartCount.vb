@@ -48,8 +48,8 @@ Public Class ChartCount
 				For iu = 1 To 5
 					strIndex = CStr(rfmValue) & CStr(ir) & CStr(iu)
 					If b(strIndex) = 1 Then
-						' Only types 0, 1, 20, 21 and 30 add keys. For 40, 41, 50 and 51 the key
-						' list stays empty, so the query counts every code above 110.
+						' Types 0, 1, 20, 21, 30 and 40 add keys. For 41, 50 and 51 the key list
+						' stays empty, so the query counts every code above 110.
 						Select Case FileType
 							Case 0, 1, 20, 21
 								' The first selected code starts the list and each later one is
@@ -59,7 +59,7 @@ Public Class ChartCount
 								Else
 									strKeySQL = strKeySQL & " OR " & RFMField & "=" & strIndex
 								End If
-							Case 30
+							Case 30, 40
 								If strKeySQL = "" Then
 									strKeySQL = RFMField & "=" & strIndex
 								Else
@@ -194,7 +194,7 @@ Public Class ChartCount
 								Else
 									strKeySQL = strKeySQL & " OR " & RFMField & "=" & strIndex
 								End If
-							Case 30
+							Case 30, 40
 								If strKeySQL = "" Then
 									strKeySQL = RFMField & "=" & strIndex
 								Else
@@ -223,7 +223,7 @@ Public Class ChartCount
 				Else
 					excelsheet = "SELECT " & RFMField & ", COUNT(*) FROM " & MainTableName & " WHERE (((" & RFMField & ") > 110) AND (" & strKeySQL & ")) GROUP BY " & RFMField
 				End If
-			Case 30
+			Case 30, 40
 				If strKeySQL = "" Then
 					excelsheet = "SELECT " & RFMField & ", COUNT(*) FROM " & MainTableName & " WHERE (((" & RFMField & ") > 110)) GROUP BY " & RFMField
 				Else
@@ -236,7 +236,7 @@ Public Class ChartCount
 		sf.Title = "CSV形式エクスポートファイルの保存"
 
 		'FileNameを設定
-		sf.FileName = (CsvFilePath & "RFM値別顧客数" & Year(Now()) & Month(Now()) & Now()) + ".csv"
+		sf.FileName = (CsvFilePath & "RFM値別顧客数" & Year(Now()) & Month(Now()) & DateAndTime.Day(Now())) + ".csv"
 
 		'[ファイルの種類]を設定
 		sf.Filter = "テキスト ファイル|*.txt;*.csv|すべてのファイル|*.*"
@@ -258,12 +258,13 @@ Public Class ChartCount
 			myConnection = Nothing
 			If FileType = "40" Then
 				myConnection = New OdbcConnection(setConnectionString())
+				myCommand = New OdbcDataAdapter(excelsheet, myConnection)
 			Else
 				myConnection = New OleDbConnection(setConnectionString())
+				myCommand = New OleDbDataAdapter(excelsheet, myConnection)
 			End If
 			myConnection.Open()
 			ds.Clear()
-			myCommand = New OleDbDataAdapter(excelsheet, CType(CObj(myConnection), OleDbConnection))
 			myCommand.Fill(ds, "RFM")
 			Module3.ExportCSV(ds, "RFM", PathName)
 		Else

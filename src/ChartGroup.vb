@@ -233,6 +233,8 @@ Public Class ChartGroup
         ' charts.
         DateCmd.Fill(dtSetG2, "g2")
 
+        ' Mono は非表示タブ上のグリッドをウィンドウ作成時に再バインドし、AllCells の列幅計算で失敗するため先に作る
+        Dim hGrid2 As IntPtr = DataGridView2.Handle
         DataGridView2.DataSource = dtSetG2.Tables("g2")
         DataGridView2.AllowUserToResizeRows = False
         ' Columns size to their content, so the date and the three-decimal averages are not cut

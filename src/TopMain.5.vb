@@ -11,7 +11,7 @@ Partial Friend Class TopMain
     ''' RFM count chart and the decile chart. Otherwise the tab selected in DialogChart decides
     ''' between the group chart and the decile chart.
     ''' </summary>
-    Public Sub mnuTargetChart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTargetChart.Click
+    Public Sub mnuTargetChart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTargetChart.Click, ToolStripButton6.Click
         If SelectRule.Text = "" Then
             Call MessageBox.Show("分析設定名を選択してください", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
