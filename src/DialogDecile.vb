@@ -152,8 +152,8 @@ Public Class DialogDecile
         Dim ToDay As DateTime = DateTime.Today
         ' The default period is one month back to today. AddMonths clamps to the end of the month,
         ' so the 31st of March gives the 28th or 29th of February.
-        StartDate.Text = ToDay.AddMonths(-1)
-        EndDate.Text = ToDay
+        StartDate.Value = ToDay.AddMonths(-1)
+        EndDate.Value = ToDay
 
         Dim dbCommand As DbCommand
         Dim SQL As String = ""

@@ -87,35 +87,35 @@ Module Module_Decile
                 ' These bounds are inclusive, unlike the exclusive ones in the sum and ranking
                 ' queries. A customer who bought only on dts or dte is counted here but never
                 ' ranked.
-                sSQL = "SELECT COUNT(T1.ID) " &
-                       "FROM (SELECT ID " &
+                sSQL = "SELECT COUNT(T1." & SubLinkField & ") " &
+                       "FROM (SELECT " & SubLinkField & " " &
                        "FROM " & SubTableName & " " &
                        "WHERE  " & DateField & " >=  #" & dts & "# AND " & DateField & " <=  #" & dte & "# " &
-                       "GROUP BY ID) AS T1"
+                       "GROUP BY " & SubLinkField & ") AS T1"
             Case 20, 21
-                sSQL = "SELECT COUNT(T1.ID) " &
-                       "FROM (SELECT ID " &
+                sSQL = "SELECT COUNT(T1." & SubLinkField & ") " &
+                       "FROM (SELECT " & SubLinkField & " " &
                        "FROM " & SubTableName & " " &
                        "WHERE  " & DateField & " >=  '" & dts & "' AND " & DateField & " <=  '" & dte & "' " &
-                       "GROUP BY ID) AS T1"
+                       "GROUP BY " & SubLinkField & ") AS T1"
             Case 30
-                sSQL = "SELECT COUNT(T1.ID) " &
-                       "FROM (SELECT ID " &
+                sSQL = "SELECT COUNT(T1." & SubLinkField & ") " &
+                       "FROM (SELECT " & SubLinkField & " " &
                        "FROM " & SubTableName & " " &
                        "WHERE  " & DateField & " >=  '" & dts & "' AND " & DateField & " <=  '" & dte & "' " &
-                       "GROUP BY ID) T1"
+                       "GROUP BY " & SubLinkField & ") T1"
             Case 40, 41
-                sSQL = "SELECT COUNT(T1.ID) " &
-                       "FROM (SELECT ID " &
+                sSQL = "SELECT COUNT(T1." & SubLinkField & ") " &
+                       "FROM (SELECT " & SubLinkField & " " &
                        "FROM " & SubTableName & " " &
                        "WHERE  " & DateField & " >=  '" & dts & "' AND " & DateField & " <=  '" & dte & "' " &
-                       "GROUP BY ID) AS T1"
+                       "GROUP BY " & SubLinkField & ") AS T1"
             Case 50, 51
-                sSQL = "SELECT COUNT(T1.ID) " &
-                       "FROM (SELECT ID " &
+                sSQL = "SELECT COUNT(T1." & SubLinkField & ") " &
+                       "FROM (SELECT " & SubLinkField & " " &
                        "FROM " & SubTableName & " " &
                        "WHERE  " & DateField & " >=  '" & dts & "' AND " & DateField & " <=  '" & dte & "' " &
-                       "GROUP BY ID) AS T1"
+                       "GROUP BY " & SubLinkField & ") AS T1"
         End Select
         com.CommandText = sSQL
         If Not IsDBNull(com.ExecuteScalar()) Then
@@ -131,24 +131,24 @@ Module Module_Decile
 
         ' ゾーン件数算出（全体件数を10で割る)
         '********************************************************************
-        iZones = Math.Floor((iTotalCid / 10) + 0.5)
+        iZones = Math.Max(iTotalCid \ 10, 1)
 
         'SQL文の生成
         '********************************************************************
         Select Case FileType
-            ' iZones is the customer count divided by ten, rounded half up. 95 customers give 10
-            ' per zone, 94 give 9, and fewer than 5 give 0. Results must come largest sum first so
+            ' iZones is the customer count divided by ten, rounded down, and at least 1. 95 customers
+            ' give 9 per zone, and zone 10 takes the other 14. Results must come largest sum first so
             ' that zone 1 holds the top spenders.
             Case 0, 1
-                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > #" & dts & "# And " & DateField & " < #" & dte & "#) GROUP BY ID ORDER BY Sum(" & MoneyField & ") DESC;"
+                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > #" & dts & "# And " & DateField & " < #" & dte & "#) GROUP BY " & SubLinkField & " ORDER BY Sum(" & MoneyField & ") DESC;"
             Case 20, 21
-                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY ID ORDER BY Sum(" & MoneyField & ") DESC"
+                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY " & SubLinkField & " ORDER BY Sum(" & MoneyField & ") DESC"
             Case 30
-                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY ID ORDER BY Sum(" & MoneyField & ") DESC"
+                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY " & SubLinkField & " ORDER BY Sum(" & MoneyField & ") DESC"
             Case 40, 41
-                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY ID ORDER BY Sum(" & MoneyField & ") DESC"
+                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY " & SubLinkField & " ORDER BY Sum(" & MoneyField & ") DESC"
             Case 50, 51
-                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY ID ORDER BY Sum(" & MoneyField & ") DESC"
+                sSQL = "SELECT Sum(" & MoneyField & ") FROM " & SubTableName & " WHERE (" & DateField & " > '" & dts & "' And " & DateField & " < '" & dte & "') GROUP BY " & SubLinkField & " ORDER BY Sum(" & MoneyField & ") DESC"
         End Select
         ' SQL文
         com.CommandText = sSQL
@@ -171,8 +171,8 @@ Module Module_Decile
             ' cumulative share.
             iItems = iItems + myReader.Item(0)
 
-            ' With iZones at 0 this never matches, so no zone is closed and nothing is written.
-            If iCount = iZones And iZoneNum < 10 Then
+            ' Nine zones close here at most; zone 10 takes the rest after the loop.
+            If iCount = iZones And iZoneNum < 9 Then
                 iCount = 0
                 iZoneNum = iZoneNum + 1
                 ' Shares are percentages cut, not rounded, to two decimals, so 1,234 of 10,000
@@ -204,8 +204,8 @@ Module Module_Decile
         Loop
 
         ' Zone 10 holds the customers left after the loop closed the ninth zone. It is written
-        ' only when exactly nine were closed. For example, 95 customers in zones of 10 leave 5 for
-        ' this row.
+        ' only when nine were closed (fewer than ten customers close fewer). For example, 95
+        ' customers in zones of 9 leave 14 for this row.
         iZoneNum = iZoneNum + 1
         douItemsRate = Math.Floor(((iSum / iSumAll) * 10000)) / 100
         douTotalRate = Math.Floor(((iItems / iSumAll) * 10000)) / 100
