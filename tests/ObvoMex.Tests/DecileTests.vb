@@ -18,7 +18,7 @@ Public Class DecileTests
         DecileTableName = Table : DecileSettingIDField = "設定名ID" : DecileDateField = "分析日"
         DecileSDateField = "期間開始日" : DecileEDateField = "期間終了日" : DecileZoneField = "デシル区分"
         DecileUCountField = "顧客数" : DecileAmountField = "購買額小計" : DecileRateField = "構成比率" : DecileTotalRateField = "累積比率"
-        Cid = 7 : StateDecile = decile : ModeFlag = 1
+        Cid = 7 : StateDecile = decile
         Dim main = ObvoMex.My.MyProject.Forms.TopMain
         main.SelectRule.Text = "デシル試験"
         Return main
@@ -133,6 +133,7 @@ Public Class DecileTests
         Dim main = MainWithSetting(1)
         Try
             ResetRegistry()
+            ModeFlag = 1
             DecileAnalysis(#2026-01-01#, #2026-12-31#)
             Assert.Null(Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Pelvolor\Common"))
             ModeFlag = 0
@@ -144,7 +145,7 @@ Public Class DecileTests
                 Assert.Equal(Convert.ToString(CInt(Date.Now.AddDays(30).ToString("yyyyMMdd")), 16), CStr(k.GetValue("4453")))
             End Using
         Finally
-            ModeFlag = 1
+            ModeFlag = 0
             main.Dispose()
         End Try
     End Sub
