@@ -18,7 +18,7 @@ Public Class DialogAnalysis
         Dim conn As Common.DbConnection = Nothing
         Dim cmd As Common.DbCommand
         Dim myReader2 As Common.DbDataReader
-        AnalyzaDate.Text = Now.ToString("yyyy/MM/dd")
+        AnalyzaDate.Value = Today
 
         Select Case FileType
             Case "0", "1"
@@ -89,7 +89,7 @@ Public Class DialogAnalysis
     Private Sub ListView1_Click(sender As Object, e As EventArgs) Handles ListView1.Click
         Try
 
-            AnalyzaDate.Text = ListView1.SelectedItems(0).Text
+            AnalyzaDate.Value = CDate(ListView1.SelectedItems(0).Text)
 
         Catch ex As Exception
 
@@ -98,7 +98,7 @@ Public Class DialogAnalysis
 
     Private Sub ListView1_DoubleClick(sender As Object, e As EventArgs) Handles ListView1.DoubleClick
         Try
-            AnalyzaDate.Text = ListView1.SelectedItems(0).Text
+            AnalyzaDate.Value = CDate(ListView1.SelectedItems(0).Text)
             AnalysisEndDate = AnalyzaDate.Text
             AnalysisStartFlag = 1
             Me.Close()

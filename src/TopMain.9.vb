@@ -337,7 +337,7 @@ Partial Friend Class TopMain
         mnuAnalysisStart_Click(Me.mnuAnalysisStart, New System.EventArgs)
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click, mnuStop.Click
         ' This only sets StopFlag and returns. Stopping depends on code that reads the flag.
         StopFlag = 1
 
