@@ -24,6 +24,7 @@ Public Class AnalysisTests
         For i = 0 To ARRAY_MAX
             AnalysisRuleName(i) = ""
         Next
+        ResetRegistry()
     End Sub
 
     ''' <summary>
