@@ -2,7 +2,8 @@
 -- Loaded by scripts/host-setup.sh into MariaDB (DSN RFMDB); tests load it into their own database.
 -- Customers by habit: 1001-1008 frequent, 1009-1018 monthly, 1019-1024 new since 2026-09, 1025-1032 frequent until 2026-05 then
 -- nothing, 1033-1038 only until 2025-09, 1039-1046 one purchase in 2025 then frequent since 2026-07, 1047-1052 one
--- purchase, 1053-1056 large amounts a few times a year, 1057-1060 no purchases.
+-- purchase, 1053-1056 large amounts a few times a year, 1057-1060 no purchases. These dates are as of 2026-12-15: the
+-- last statement shifts every purchase so that the day of loading stands where 2026-12-15 stands.
 DROP TABLE IF EXISTS purchases;
 DROP TABLE IF EXISTS customers;
 CREATE TABLE customers (customer_id INT NOT NULL PRIMARY KEY, customer_name VARCHAR(50) NOT NULL, rfm_code INT NULL, rank_code INT NULL, select_flag INT NOT NULL DEFAULT 0) DEFAULT CHARSET=utf8mb4;
@@ -1005,3 +1006,4 @@ INSERT INTO purchases (customer_id, purchase_date, amount) VALUES
 (1005,'2026-12-09',16100),
 (1009,'2026-12-09',3300),
 (1046,'2026-12-09',6400);
+UPDATE purchases SET purchase_date = DATE_ADD(purchase_date, INTERVAL DATEDIFF(CURDATE(), '2026-12-15') DAY);

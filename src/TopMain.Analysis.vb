@@ -50,16 +50,17 @@ Partial Friend Class TopMain
             BeginDate = CDate("1900/01/01")
         End If
 
-        ' 顧客ごとの最終購買日・購買回数・購買金額合計。チェックボタンと同じく分析開始日以降、金額0以上の履歴のみ
+        ' 顧客ごとの最終購買日・購買回数・購買金額合計。チェックボタンと同じく分析開始日以降、金額0以上の履歴のみ。
+        ' 分析日の翌日以降の購買は数えない（分析日時点の分析）
         Select Case FileType
             Case "0", "1"
-                SQL = "SELECT [" & SubLinkField & "] AS CustomerID, MAX(CDate([" & Trim(DateField) & "])) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM([" & Trim(MoneyField) & "]) AS MonetarySum FROM [" & Trim(SubTableName) & "] WHERE [" & DateField & "] >= ? AND [" & MoneyField & "] >= 0 GROUP BY [" & SubLinkField & "]"
+                SQL = "SELECT [" & SubLinkField & "] AS CustomerID, MAX(CDate([" & Trim(DateField) & "])) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM([" & Trim(MoneyField) & "]) AS MonetarySum FROM [" & Trim(SubTableName) & "] WHERE [" & DateField & "] >= ? AND [" & DateField & "] < ? AND [" & MoneyField & "] >= 0 GROUP BY [" & SubLinkField & "]"
             Case "20", "21"
-                SQL = "SELECT [" & SubLinkField & "] AS CustomerID, MAX(CAST([" & Trim(DateField) & "] AS datetime)) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM([" & Trim(MoneyField) & "]) AS MonetarySum FROM [" & Trim(SubTableName) & "] WHERE [" & DateField & "] >= ? AND [" & MoneyField & "] >= 0 GROUP BY [" & SubLinkField & "]"
+                SQL = "SELECT [" & SubLinkField & "] AS CustomerID, MAX(CAST([" & Trim(DateField) & "] AS datetime)) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM([" & Trim(MoneyField) & "]) AS MonetarySum FROM [" & Trim(SubTableName) & "] WHERE [" & DateField & "] >= ? AND [" & DateField & "] < ? AND [" & MoneyField & "] >= 0 GROUP BY [" & SubLinkField & "]"
             Case "30"
-                SQL = "SELECT " & SubLinkField & " AS CustomerID, MAX(TO_DATE(" & Trim(DateField) & ")) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM(" & Trim(MoneyField) & ") AS MonetarySum FROM " & Trim(SubTableName) & " WHERE " & DateField & " >= ? AND " & MoneyField & " >= 0 GROUP BY " & SubLinkField
+                SQL = "SELECT " & SubLinkField & " AS CustomerID, MAX(TO_DATE(" & Trim(DateField) & ")) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM(" & Trim(MoneyField) & ") AS MonetarySum FROM " & Trim(SubTableName) & " WHERE " & DateField & " >= ? AND " & DateField & " < ? AND " & MoneyField & " >= 0 GROUP BY " & SubLinkField
             Case "40", "41", "50", "51"
-                SQL = "SELECT " & SubLinkField & " AS CustomerID, MAX(DATE(" & Trim(DateField) & ")) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM(" & Trim(MoneyField) & ") AS MonetarySum FROM " & Trim(SubTableName) & " WHERE " & DateField & " >= ? AND " & MoneyField & " >= 0 GROUP BY " & SubLinkField
+                SQL = "SELECT " & SubLinkField & " AS CustomerID, MAX(DATE(" & Trim(DateField) & ")) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM(" & Trim(MoneyField) & ") AS MonetarySum FROM " & Trim(SubTableName) & " WHERE " & DateField & " >= ? AND " & DateField & " < ? AND " & MoneyField & " >= 0 GROUP BY " & SubLinkField
         End Select
 
         ' フィールド名の囲み: Access・SQL Serverは[ ]、その他はそのまま（TopMain.9.vb と同じ）
@@ -124,6 +125,9 @@ Partial Friend Class TopMain
             cm.CommandText = SQL
             prm = cm.CreateParameter()
             prm.Value = BeginDate
+            cm.Parameters.Add(prm)
+            prm = cm.CreateParameter()
+            prm.Value = AnalysisEndDate.Date.AddDays(1)
             cm.Parameters.Add(prm)
             rd = cm.ExecuteReader()
             While rd.Read()
