@@ -311,7 +311,7 @@ Partial Friend Class TopMain
     End Sub
 
     'メイン画面をすべてクリアする
-    Public Sub mnuTargetAllClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTargetAllClear.Click
+    Public Sub mnuTargetAllClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTargetAllClear.Click, SelectClear.Click
         Call TopMainAllClear()
     End Sub
 

@@ -11,15 +11,16 @@ Partial Class TopMain
     ''' <summary>
     ''' Asks for the output type and date, then the target file. It builds a SELECT in the dialect
     ''' of FileType, fills the "Result" table of dtSetResult, and writes that table to the chosen
-    ''' CSV file.
+    ''' CSV file. With ViewOnly (閲覧表示, AnalysisListView) it stops after the fill, with no file
+    ''' dialog.
     ''' </summary>
-    Private Sub AnalysisListExport()
+    Private Sub AnalysisListExport(Optional ByVal ViewOnly As Boolean = False)
         Dim CsvFile As String
         Dim i As Byte
         Dim j As Byte
         Dim k As Byte
-        ' Chooses the output: 0 for the RFM result and 1 for the decile result. The decile query
-        ' branch below also checks this flag, not only the dialog tab.
+        ' Chooses the output: 0 for the RFM result and 1 for the decile result, from the message
+        ' box or from the tab chosen in DialogOutput. The file name and the query follow it.
         Dim l As Short
         Dim SaveFileDialog1 As SaveFileDialog
         Dim stCode As String
@@ -54,11 +55,12 @@ Partial Class TopMain
                 l = 1
             End If
         Else
+            dtmOutputDateS = "0:00:00"
             DialogOutput.ShowDialog()
-            ' If DialogOutput leaves dtmOutputDate at "0:00:00", no date was chosen and nothing is
-            ' exported.
-            If dtmOutputDate = "0:00:00" Then Exit Sub
-            l = 0
+            ' If DialogOutput leaves the date of the chosen tab at "0:00:00", no date was chosen and
+            ' nothing is exported.
+            l = DialogOutput.TabControl1.SelectedIndex
+            If (l = 0 And dtmOutputDate = "0:00:00") Or (l = 1 And dtmOutputDateS = "0:00:00") Then Exit Sub
         End If
 
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -66,11 +68,11 @@ Partial Class TopMain
         SaveFileDialog1 = New SaveFileDialog()
         SaveFileDialog1.Title = "CSV形式エクスポートファイルの保存"
 
-        If DialogOutput.TabControl1.SelectedIndex = 0 And l = 0 Then
+        If l = 0 Then
             ' The suffix marks the kind of result, R for RFM and D for decile, after the setting
             ' name and today's date.
             SaveFileDialog1.FileName = SelectRule.Text & Now.ToString("yyyyMMdd") & "R.csv"
-        ElseIf DialogOutput.TabControl1.SelectedIndex = 1 Then
+        ElseIf l = 1 Then
             SaveFileDialog1.FileName = SelectRule.Text & Now.ToString("yyyyMMdd") & "D.csv"
         End If
 
@@ -80,15 +82,15 @@ Partial Class TopMain
 
         Dim tmpq As String
 
-        If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
+        If ViewOnly OrElse SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             CsvFile = SaveFileDialog1.FileName
             ' The old file is removed first so the export starts from an empty file. File.Delete
             ' does not throw when the path does not exist.
-            File.Delete(CsvFile)
+            If Not ViewOnly Then File.Delete(CsvFile)
 
             tmpq = ""
 
-            If DialogOutput.TabControl1.SelectedIndex = 0 Then
+            If l = 0 Then
 
                 If dtmOutputDate = "0:00:00" Then
 
@@ -297,9 +299,9 @@ Partial Class TopMain
 
             Dim Connection As Common.DbConnection = Nothing
             Dim DataAdapter As Common.DbDataAdapter
-            ' Clearing the data set stops rows from an earlier export from being mixed into this
-            ' one.
-            dtSetResult.Clear()
+            ' Dropping the tables stops the rows and columns of an earlier export (RFM or decile)
+            ' from being mixed into this one.
+            dtSetResult.Tables.Clear()
 
             ' Only "40" is read over ODBC. Every other type, including "41", goes through OLE DB.
             If Not FileType = "40" Then
@@ -312,6 +314,8 @@ Partial Class TopMain
 
             Connection.Open()
             DataAdapter.Fill(dtSetResult, "Result")
+            ' 閲覧表示（AnalysisListView）はここまで
+            If ViewOnly Then Exit Sub
 
             'CSV出力
             ExportCSV(dtSetResult, "Result", CsvFile)

@@ -344,7 +344,7 @@ Partial Friend Class TopMain
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click, mnuTargetView.Click
         Try
             ' Any exception is discarded without a message.
             AnalysisListView()
@@ -352,7 +352,7 @@ Partial Friend Class TopMain
         End Try
     End Sub
 
-    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, mnuTargetExport.Click
         Try
             ' Any exception from the export is discarded without a message.
             AnalysisListExport()
