@@ -313,7 +313,7 @@ Public Class SelectionTests
         End Try
     End Sub
 
-    <Fact(Skip:="ChartPersonal cannot be built under Mono until the chart control of issue 8 lands (Chart.BeginInit throws)")>
+    <Fact>
     Public Sub CustomerClickOpensChartPersonalWithPurchasesAndTotals()
         PrepareResults()
         Dim main = ChooseSetting(ObvoMex.My.MyProject.Forms.TopMain, "1", "0", "0")
