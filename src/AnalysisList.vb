@@ -29,6 +29,9 @@ Public Class AnalysisList
             ' while the new-setup dialog is open.
             targetRule = ""
 
+            ' ランク表は保存先になる空き番号で、空の表から編集する
+            ArrangeNumber = Arrange_FreeNumber()
+            AnalysisRule.RankClear()
             AnalysisRule.ShowDialog()
         Catch exc As Exception
         End Try
@@ -66,8 +69,9 @@ Public Class AnalysisList
             ' The copy is treated as a new setup, the same way the New button marks one.
             AddNewRuleFlag = 1
 
-            ' The index of the source setup is published in ArrangeNumber before the dialog opens.
-            ArrangeNumber = i
+            ' The copy is edited in the slot Arrange_Addition stores it in; the grid loop below
+            ' copies the source's grid there, so the source keeps its own.
+            ArrangeNumber = Arrange_FreeNumber()
 
             With AnalysisRule
 
@@ -151,8 +155,9 @@ Public Class AnalysisList
                             ' gives "231", for 125 cells in all.
                             key = j & K & l
 
-                            ' Each value from 1 to 5 sets one colour. Any other value leaves that
-                            ' button's current BackColor unchanged.
+                            a(j, K, l, ArrangeNumber) = a(j, K, l, i)
+                            ' Each value from 1 to 5 sets one colour; any other value shows the
+                            ' cell as unranked.
                             Select Case a(j, K, l, i)
                                 Case 1
                                     .bt(key).BackColor = Color.Red
@@ -161,9 +166,11 @@ Public Class AnalysisList
                                 Case 3
                                     .bt(key).BackColor = Color.Yellow
                                 Case 4
-                                    .bt(key).BackColor = Color.YellowGreen
+                                    .bt(key).BackColor = Color.GreenYellow
                                 Case 5
                                     .bt(key).BackColor = Color.LightSkyBlue
+                                Case Else
+                                    .bt(key).BackColor = System.Drawing.SystemColors.Control
                             End Select
                         Next
                     Next
@@ -292,7 +299,7 @@ Public Class AnalysisList
                             ' "154".
                             key = j & K & l
 
-                            ' Values outside 1 to 5 leave the button colour as it is.
+                            ' Values outside 1 to 5 show the cell as unranked.
                             Select Case a(j, K, l, i)
                                 Case 1
                                     .bt(key).BackColor = Color.Red
@@ -301,9 +308,11 @@ Public Class AnalysisList
                                 Case 3
                                     .bt(key).BackColor = Color.Yellow
                                 Case 4
-                                    .bt(key).BackColor = Color.YellowGreen
+                                    .bt(key).BackColor = Color.GreenYellow
                                 Case 5
                                     .bt(key).BackColor = Color.LightSkyBlue
+                                Case Else
+                                    .bt(key).BackColor = System.Drawing.SystemColors.Control
                             End Select
                         Next
                     Next
@@ -446,7 +455,8 @@ Public Class AnalysisList
 
             With AnalysisRule
 
-                ' Unlike Change, this path does not assign Cid before filling the dialog.
+                Cid = ConID(i)
+
                 .EditRuleName.Text = AnalysisRuleName(i)
 
                 .dbFileType.Text = dbFileType(i)
@@ -522,7 +532,7 @@ Public Class AnalysisList
                             ' "335".
                             key = j & K & l
 
-                            ' Values outside 1 to 5 leave the button colour unchanged.
+                            ' Values outside 1 to 5 show the cell as unranked.
                             Select Case a(j, K, l, i)
                                 Case 1
                                     .bt(key).BackColor = Color.Red
@@ -531,9 +541,11 @@ Public Class AnalysisList
                                 Case 3
                                     .bt(key).BackColor = Color.Yellow
                                 Case 4
-                                    .bt(key).BackColor = Color.YellowGreen
+                                    .bt(key).BackColor = Color.GreenYellow
                                 Case 5
                                     .bt(key).BackColor = Color.LightSkyBlue
+                                Case Else
+                                    .bt(key).BackColor = System.Drawing.SystemColors.Control
                             End Select
                         Next
                     Next

@@ -28,7 +28,7 @@ Partial Friend Class AnalysisRule
 		Call RankClear()
 
 	End Sub
-	Private Sub RankClear()
+	Friend Sub RankClear()
 
 		Dim x As Byte
 		Dim y As Byte
@@ -120,7 +120,8 @@ Partial Friend Class AnalysisRule
 			dbConnection.Open()
 			dbCommand.CommandText = dbCommandText
 			dbReader = dbCommand.ExecuteReader()
-			dbRFMDateField.Items.Clear()
+			' 埋めるデシル欄(dbDecile & obj & Field)だけをクリアする
+			CType(Controls.Find("dbDecile" & obj & "Field", True)(0), ComboBox).Items.Clear()
 			With dbReader
 				For i = 0 To .FieldCount - 1
 					' One routine serves all nine decile combos, and the key picks which list gets

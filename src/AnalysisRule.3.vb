@@ -228,7 +228,7 @@ ErrorHandler:
 		End If
 	End Sub
 	
-	Private Sub bt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub bt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles bt.Click
         ' Each button index encodes one grid cell as decimal digits: index 253 gives r=2, f=5,
         ' m=3. Str puts a leading space before positive numbers, and Trim removes it so that Mid
         ' starts at the first digit. A digit past the end of a shorter index reads as 0, because

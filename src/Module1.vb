@@ -276,14 +276,8 @@ Module Module1
         Dim i As Short          '配列要素数
         Dim Number As Integer   '要素数再計算用
 
-        ' 分析ルール未設定箇所を探し出す
-        For i = 0 To RuleCount
-            ' Nothing and "" both count as a free slot, matching the Len() = 0 test in
-            ' AnalysisList_Refresh.
-            If String.IsNullOrEmpty(AnalysisRuleName(i)) Then
-                Exit For
-            End If
-        Next i
+        ' 分析ルール未設定箇所を探し出す(新規・コピーの編集中は ArrangeNumber も同じ番号を指す)
+        i = Arrange_FreeNumber()
 
         ' The new ID is one more than the value read from ClassRegistry. It is written back only
         ' after setArrangeData has stored it in ConID, so the registry and the slot hold the same
@@ -304,6 +298,21 @@ Module Module1
         AddNewRuleFlag = 0
 
     End Sub
+
+    ''' <summary>
+    ''' 新しい分析ルールを入れる番号: 0 から RuleCount までで名前の空いた最初の番号、なければ RuleCount + 1
+    ''' </summary>
+    Public Function Arrange_FreeNumber() As Short
+        Dim i As Short
+        For i = 0 To RuleCount
+            ' Nothing and "" both count as a free slot, matching the Len() = 0 test in
+            ' AnalysisList_Refresh.
+            If String.IsNullOrEmpty(AnalysisRuleName(i)) Then
+                Exit For
+            End If
+        Next i
+        Return i
+    End Function
 
     ''' <summary>
     ''' 分析ルール番号が設定保存されている場所を、上書き保存する

@@ -10,6 +10,15 @@ Partial Friend Class TopMain
     '''</summary>
     Private Sub mnuSetRule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetRule.Click, ToolStripButton7.Click
         AnalysisList.ShowDialog()
+
+        ' 一覧の FormClosed が SelectRule を詰め直すと選択は外れる(表示名は残る)。一覧での編集は
+        ' ArrangeNumber・Cid も動かすので、表示中の設定が残っていれば読み込み直し、
+        ' なければ空欄にして前の設定の値を残さない
+        SelectRule.SelectedIndex = SelectRule.Items.IndexOf(SelectRule.Text)
+        If SelectRule.SelectedIndex < 0 Then
+            SelectRule.Text = ""
+            TopMainAllClear()
+        End If
     End Sub
 
     '''<summary>
