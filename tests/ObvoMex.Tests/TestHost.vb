@@ -61,6 +61,34 @@ Public Module TestHost
         End Using
     End Function
 
+    ''' <summary>
+    ''' Fills setting slot i as the settings dialog stores it, for the test database: type "40", DSN
+    ''' RFMTEST, customers/purchases, RFM into rfm_code/rank_code (flag select_flag) when output1 is
+    ''' "1", into the table 分析結果 when output2 is "1", decile table デシル分析結果 (these are the
+    ''' tables the dialog creates), the borders R 30/90/180/365/366, F 10/9/5/2/1,
+    ''' M 150000/149999/60000/20000/5000 and ConID 100 + i. The rank grid a(,,,i) is left as it is.
+    ''' Choose it in TopMain.SelectRule to load it into the globals.
+    ''' </summary>
+    Public Sub FillTestSlot(i As Short, name As String, Optional output1 As String = "1", Optional output2 As String = "1")
+        AnalysisRuleName(i) = name : ConID(i) = 100 + i : RuleDataCheck(i) = "0"
+        dbFileType(i) = "40" : dbServerName(i) = TestDsn : dbUserID(i) = "rfm" : dbFilePasswd(i) = "rfm"
+        dbFileName(i) = "" : dbDatabaseName(i) = "" : StartDate(i) = ""
+        OutputTable1(i) = output1 : OutputTable1b(i) = output1 : OutputTable2(i) = output2 : OutputTable2b(i) = output2
+        UseSelectField(i) = output1 : chkRFM(i) = "1" : chkDecile(i) = "1"
+        dbMainTableName(i) = "customers" : dbMainLinkField(i) = "customer_id" : dbCustomerNameField(i) = "customer_name"
+        dbRFMField(i) = "rfm_code" : dbRankField(i) = "rank_code" : dbSelectField(i) = "select_flag"
+        dbSubTableName(i) = "purchases" : dbSubLinkField(i) = "customer_id" : dbDateField(i) = "purchase_date" : dbMoneyField(i) = "amount"
+        dbRFMTableName(i) = "分析結果" : dbRFMLinkField(i) = "顧客ID" : dbRFMSettingIDField(i) = "設定名ID"
+        dbRFMDateField(i) = "分析日" : dbRFMField2(i) = "RFM値" : dbRankField2(i) = "ランク値"
+        dbDecileTableName(i) = "デシル分析結果" : dbDecileSettingIDField(i) = "設定名ID" : dbDecileDateField(i) = "分析日"
+        dbDecileSDateField(i) = "期間開始日" : dbDecileEDateField(i) = "期間終了日" : dbDecileZoneField(i) = "デシル区分"
+        dbDecileUCountField(i) = "顧客数" : dbDecileAmountField(i) = "購買額小計" : dbDecileRateField(i) = "構成比率" : dbDecileTotalRateField(i) = "累積比率"
+        borderR5(i) = 30 : borderR4(i) = 90 : borderR3(i) = 180 : borderR2(i) = 365 : borderR1(i) = 366
+        borderF5(i) = 10 : borderF4(i) = 9 : borderF3(i) = 5 : borderF2(i) = 2 : borderF1(i) = 1
+        borderM5(i) = 150000 : borderM4(i) = 149999 : borderM3(i) = 60000 : borderM2(i) = 20000 : borderM1(i) = 5000
+        If RuleCount < i Then RuleCount = i
+    End Sub
+
     ''' <summary>Removes the program's registry keys and its trial note file: a first start.</summary>
     Public Sub ResetRegistry()
         Try
