@@ -137,6 +137,8 @@ Public NotInheritable Class ModalDriver
     End Property
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
+        ' A form that has closed may open again (default instances): answer it again then.
+        seen.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f) Then
                 seen.Add(f)
