@@ -14,11 +14,18 @@ Public Class DialogAnalysis
     End Sub
 
     Private Sub DialogAnalysis_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        AnalyzaDate.Value = Today
+        FillAnalysisDates(ListView1)
+    End Sub
+
+    '''<summary>
+    '''選択中の設定の分析日（分析結果テーブル）を一覧に入れる。分析結果の削除（DialogDelete）も使う
+    '''</summary>
+    Friend Shared Sub FillAnalysisDates(ByVal ListView1 As ListView)
         Dim strLoadOrder As String = ""
         Dim conn As Common.DbConnection = Nothing
         Dim cmd As Common.DbCommand
         Dim myReader2 As Common.DbDataReader
-        AnalyzaDate.Value = Today
 
         Select Case FileType
             Case "0", "1"

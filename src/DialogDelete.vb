@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' 分析結果の削除: 選択中の設定の分析日を分析結果テーブルから一覧し、OKで選んだ日を dtmDeleteDate に渡す。
 ''' Cancel では dtmDeleteDate は呼び出し元が入れた "0:00:00" のままで、何も削除されない。
@@ -11,61 +9,8 @@ Public Class DialogDelete
     End Sub
 
     Private Sub DialogDelete_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim strLoadOrder As String = ""
-        Dim conn As Common.DbConnection = Nothing
-        Dim cmd As Common.DbCommand
-        Dim myReader2 As Common.DbDataReader
-
         ' DialogAnalysis と同じ一覧（設定IDごとの分析日）
-        Select Case FileType
-            Case "0", "1"
-                strLoadOrder = "SELECT " & RFMDateField & " As RFMDate FROM [" & Trim(RFMTableName) & "] WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField & ";"
-
-            Case "20", "21"
-                strLoadOrder = "SELECT " & RFMDateField & " As RFMDate FROM [" & Trim(RFMTableName) & "] WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField & ";"
-
-            Case "30"
-                strLoadOrder = "SELECT " & RFMDateField & " As RFMDate FROM " & Trim(RFMTableName) & " WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField
-
-            Case "40"
-                strLoadOrder = "SELECT " & RFMDateField & " As RFMDate FROM " & Trim(RFMTableName) & " WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField
-        End Select
-
-        Try
-            If FileType = "40" Then
-                conn = New Odbc.OdbcConnection(setConnectionString())
-                cmd = New Odbc.OdbcCommand
-            Else
-                conn = New OleDb.OleDbConnection(setConnectionString())
-                cmd = New OleDb.OleDbCommand
-            End If
-
-            conn.Open()
-
-            cmd.Connection = conn
-            cmd.CommandText = strLoadOrder
-            Dim prmCid As Common.DbParameter = cmd.CreateParameter()
-            prmCid.Value = Cid
-            cmd.Parameters.Add(prmCid)
-
-            myReader2 = cmd.ExecuteReader()
-            ListView1.Items.Clear()
-            Dim nDate As Date
-            While myReader2.Read()
-                nDate = myReader2("RFMDate")
-                ListView1.Items.Add(New ListViewItem(nDate.ToString("yyyy/MM/dd")))
-            End While
-
-            myReader2.Close()
-
-        Catch ex As Exception
-            MessageBox.Show("分析結果テーブルを読み込めません。分析設定とデータベースを確認してください。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            If Not conn Is Nothing Then
-                conn.Close()
-            End If
-        End Try
-
+        DialogAnalysis.FillAnalysisDates(ListView1)
     End Sub
 
     Private Sub OkButton_Click(sender As Object, e As EventArgs) Handles OkButton.Click
