@@ -27,7 +27,7 @@ Public Class DialogOutput2
         ' start.
         Dim OutputDateE As Date = Today
         Dim OutputDateS As Date = OutputDateE.AddYears(-1)
-        StartDate.Text = CStr(OutputDateS)
-        EndDate.Text = CStr(OutputDateE)
+        StartDate.Value = OutputDateS
+        EndDate.Value = OutputDateE
     End Sub
 End Class
