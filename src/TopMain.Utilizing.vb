@@ -159,6 +159,7 @@ Partial Friend Class TopMain
             MessageBox.Show("エクスポートが終了しました。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             DataGridView1.DataSource = dtSetResult.Tables("Result")
+            SelectRecordCount.Text = "表示件数：" & dtSetResult.Tables("Result").Rows.Count & "件"
             Windows.Forms.Cursor.Current = Cursors.Default
         End If
     End Sub

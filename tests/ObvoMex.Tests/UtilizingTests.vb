@@ -115,6 +115,7 @@ Public Class UtilizingTests
             Assert.Same(main.dtSetResult.Tables("Result"), main.DataGridView1.DataSource)
             Assert.Equal({"1001"}, Ids(main.dtSetResult.Tables("Result").Rows))
             Assert.Equal(5, main.dtSetResult.Tables("Result").Columns.Count)
+            Assert.Equal("表示件数：1件", main.SelectRecordCount.Text)
         Finally
             main.Dispose()
         End Try
