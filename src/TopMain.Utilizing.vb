@@ -84,7 +84,7 @@ Partial Friend Class TopMain
     ''' <summary>
     ''' DialogRFM で選んだ基準分析日のRFM値と直近の分析のRFM値を比べ、リピート顧客（blnRepeat）
     ''' またはスリープ顧客の顧客マスターの行を DataGridView1 に表示するか（OutputMode 0）、
-    ''' CSVファイルに出力する（OutputMode 1）。どちらも基準分析日を含めてそれ以降に3回以上の購買が
+    ''' CSVファイルに出力する（OutputMode 1）。どちらも基準分析日を含めてそれまでに3回以上の購買が
     ''' ある顧客が対象。DialogRFM のキャンセルでは何もしない。
     ''' </summary>
     Private Sub UtilizingCustomer(ByVal blnRepeat As Boolean)
@@ -94,7 +94,7 @@ Partial Friend Class TopMain
         Dim BaseCode As New Dictionary(Of String, Integer)      ' 基準分析日のRFM値
         Dim LastCode As New Dictionary(Of String, Integer)      ' 直近の分析のRFM値
         Dim MaxR As New Dictionary(Of String, Integer)          ' 基準分析日以降のRの最大値
-        Dim PurchaseCount As New Dictionary(Of String, Integer) ' 基準分析日以降の購買回数
+        Dim PurchaseCount As New Dictionary(Of String, Integer) ' 基準分析日を含めてそれまでの購買回数
         Dim Target As New HashSet(Of String)
 
         '基準分析日と閲覧・出力の選択（キャンセルでは 0:00:00 のまま）
@@ -129,9 +129,9 @@ Partial Friend Class TopMain
             If Not MaxR.ContainsKey(strID) OrElse MaxR(strID) < intCode \ 100 Then MaxR(strID) = intCode \ 100
         Next
 
-        '基準分析日を含めてそれ以降の購買回数
+        '基準分析日を含めてそれまでの購買回数
         For Each row As DataRow In UtilizingQuery("SELECT " & SubLinkField & ", COUNT(*) FROM " & UtilizingTableName(SubTableName) _
-                & " WHERE " & DateField & ">=? GROUP BY " & SubLinkField, dtmOutputDate).Rows
+                & " WHERE " & DateField & "<? GROUP BY " & SubLinkField, dtmOutputDate.AddDays(1)).Rows
             PurchaseCount(CStr(row(0))) = CInt(row(1))
         Next
 

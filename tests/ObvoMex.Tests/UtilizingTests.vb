@@ -8,8 +8,8 @@ Public Class UtilizingTests
     ''' <summary>The analysis dates of setting 1: the base date is Dates(1), the latest Dates(3).</summary>
     Private Shared ReadOnly Dates As Date() = {#2025-12-31#, #2026-03-31#, #2026-06-30#, #2026-12-15#}
 
-    ''' <summary>Codes of setting 1 at the four dates and purchases on or after the base date
-    ''' (a purchase on the day before does not count).
+    ''' <summary>Codes of setting 1 at the four dates and purchases up to and including the base date
+    ''' (a purchase on the day after does not count).
     ''' Repeat: 1001 yes (F and M up by one, R 4, three purchases with one on the base date);
     ''' 1002 R 3, 1003 F not up, 1004 M not up, 1005 two purchases: no.
     ''' Sleep: 1007 yes (R 4 once, F 3, F and M unchanged), 1012 yes (R 5 on the base date itself);
@@ -29,8 +29,8 @@ Public Class UtilizingTests
             Exec(cn, "INSERT INTO 分析結果 VALUES (1001, 2, '2026-01-15', 111, 'A')")
             Exec(cn, "DELETE FROM purchases WHERE customer_id BETWEEN 1001 AND 1012")
             For Each id In Codes.Keys
-                Dim first = If(id = 1005 Or id = 1011, "2026-03-30", "2026-03-31")
-                Exec(cn, String.Format("INSERT INTO purchases (customer_id, purchase_date, amount) VALUES ({0}, '{1}', 1000), ({0}, '2026-05-10', 1000), ({0}, '2026-07-10', 1000)", id, first))
+                Dim last = If(id = 1005 Or id = 1011, "2026-04-01", "2026-03-31")
+                Exec(cn, String.Format("INSERT INTO purchases (customer_id, purchase_date, amount) VALUES ({0}, '2026-01-10', 1000), ({0}, '2026-02-10', 1000), ({0}, '{1}', 1000)", id, last))
             Next
         End Using
         FileType = "40" : ServerName = TestDsn : UserID = "rfm" : FilePasswd = "rfm" : Cid = 1
@@ -102,7 +102,7 @@ Public Class UtilizingTests
     End Sub
 
     <Fact>
-    Public Sub RepeatButtonShowsTheCustomersWhoseFAndMRoseWithRAtLeast4AndThreePurchasesSinceTheBase()
+    Public Sub RepeatButtonShowsTheCustomersWhoseFAndMRoseWithRAtLeast4AndThreePurchasesByTheBase()
         Dim main = ObvoMex.My.MyProject.Forms.TopMain
         Try
             main.SelectRule.Text = "RFMテーブル出力"
