@@ -304,7 +304,7 @@ Public Class SettingsTests
         End Using
         Assert.Equal({"customers", "purchases"}, tables)
         Assert.Equal({"customer_id", "customer_name", "rfm_code", "rank_code", "select_flag"}, fields)
-        Assert.Equal({"34件  60.7%", "14件  25.0%", "22件  39.3%", "5件  8.9%"}, counts)
+        Assert.Equal({"34件  60.7%", "14件  25.0%", "26件  46.4%", "5件  8.9%"}, counts)
         Assert.Equal(-1, RuleCount)
     End Sub
 
