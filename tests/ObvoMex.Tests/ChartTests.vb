@@ -84,18 +84,6 @@ Public Class ChartTests
         File.Delete(csv)
     End Sub
 
-    ''' <summary>Types the file name into Mono's save dialog and presses its save button.</summary>
-    Private Shared Sub SaveAs(dialog As Form, file As String)
-        Dim controls As New List(Of Control)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             controls.Add(c)
-                                             For Each k As Control In c.Controls : walk(k) : Next
-                                         End Sub
-        walk(dialog)
-        controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        dialog.AcceptButton.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub ChartGroupBarsTheCodesOnTheChartDateAndTheTrendOfThatGroup()
         b(454) = 1 : b(343) = 1

@@ -99,6 +99,18 @@ Public Module TestHost
         If File.Exists(note) Then File.Delete(note)
     End Sub
 
+    ''' <summary>Types the file name into Mono's save dialog and presses its save button.</summary>
+    Public Sub SaveAs(dialog As Form, file As String)
+        Dim controls As New List(Of Control)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             controls.Add(c)
+                                             For Each k As Control In c.Controls : walk(k) : Next
+                                         End Sub
+        walk(dialog)
+        controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.AcceptButton.PerformClick()
+    End Sub
+
 End Module
 
 ''' <summary>

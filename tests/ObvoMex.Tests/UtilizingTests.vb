@@ -49,18 +49,6 @@ Public Class UtilizingTests
         d.OkButton.PerformClick()
     End Sub
 
-    ''' <summary>Types the file name into Mono's save dialog and presses its save button.</summary>
-    Private Shared Sub SaveAs(dialog As Form, file As String)
-        Dim controls As New List(Of Control)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             controls.Add(c)
-                                             For Each k As Control In c.Controls : walk(k) : Next
-                                         End Sub
-        walk(dialog)
-        controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        dialog.AcceptButton.PerformClick()
-    End Sub
-
     Private Shared Function Ids(rows As IEnumerable) As String()
         Return rows.Cast(Of Object).Select(Function(r) If(TypeOf r Is DataRow, CType(r, DataRow)(0), CType(r, DataGridViewRow).Cells(0).Value)).
             Where(Function(v) v IsNot Nothing).Select(Function(v) CStr(v)).ToArray()
