@@ -29,8 +29,6 @@ Partial Friend Class TopMain
         Dim Rows As New List(Of Object())
         Dim R, F, M As Byte
         Dim Days As Integer
-        Dim Count As Integer
-        Dim Amount As Decimal
         Dim k, p As Integer
         ' 実行中に設定が選び直されても、開始時の設定で最後まで処理する
         Dim No As Short = ArrangeNumber
@@ -163,37 +161,9 @@ Partial Friend Class TopMain
                     R = 0
                 End If
 
-                ' F: 購買回数。F5: F5回以上、F4: F3+1～F4回、… F2: F1+1～F2回、F1: F1回以下
-                Count = CInt(Rows(k)(2))
-                If Count >= lngF5 Then
-                    F = 5
-                ElseIf Count >= lngF3 + 1 And Count <= lngF4 Then
-                    F = 4
-                ElseIf Count >= lngF2 + 1 And Count <= lngF3 Then
-                    F = 3
-                ElseIf Count >= lngF1 + 1 And Count <= lngF2 Then
-                    F = 2
-                ElseIf Count <= lngF1 Then
-                    F = 1
-                Else
-                    F = 0
-                End If
-
-                ' M: 購買金額合計。M5: M5以上、M4: M3+1～M4、… M2: M1+1～M2、M1: M1以下
-                Amount = CDec(Rows(k)(3))
-                If Amount >= lngM5 Then
-                    M = 5
-                ElseIf Amount >= lngM3 + 1 And Amount <= lngM4 Then
-                    M = 4
-                ElseIf Amount >= lngM2 + 1 And Amount <= lngM3 Then
-                    M = 3
-                ElseIf Amount >= lngM1 + 1 And Amount <= lngM2 Then
-                    M = 2
-                ElseIf Amount <= lngM1 Then
-                    M = 1
-                Else
-                    M = 0
-                End If
+                ' F: 購買回数、M: 購買金額合計
+                F = BandOf(CDec(Rows(k)(2)), lngF5, lngF4, lngF3, lngF2, lngF1)
+                M = BandOf(CDec(Rows(k)(3)), lngM5, lngM4, lngM3, lngM2, lngM1)
 
                 ' どれかが区分外の顧客は分析対象外（RFM値 111～555 のみを書き込む）
                 If R > 0 And F > 0 And M > 0 Then
@@ -244,6 +214,25 @@ Partial Friend Class TopMain
             End If
         End If
     End Sub
+
+    '''<summary>
+    '''F・M の区分（チェックボタンと同じ）。5: B5以上、4: B3+1～B4、3: B2+1～B3、2: B1+1～B2、1: B1以下、
+    '''どれにも入らなければ 0
+    '''</summary>
+    Private Shared Function BandOf(ByVal Value As Decimal, ByVal B5 As Integer, ByVal B4 As Integer, ByVal B3 As Integer, ByVal B2 As Integer, ByVal B1 As Integer) As Byte
+        If Value >= B5 Then
+            Return 5
+        ElseIf Value >= B3 + 1 And Value <= B4 Then
+            Return 4
+        ElseIf Value >= B2 + 1 And Value <= B3 Then
+            Return 3
+        ElseIf Value >= B1 + 1 And Value <= B2 Then
+            Return 2
+        ElseIf Value <= B1 Then
+            Return 1
+        End If
+        Return 0
+    End Function
 
     '''<summary>
     '''選択中の分析設定の前回の分析日と件数（全顧客数・分析対象・対象外）を表示する
