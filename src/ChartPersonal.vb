@@ -31,6 +31,10 @@ Public Class ChartPersonal
         Dim conn As DbConnection = Nothing
         Dim adapter As DbDataAdapter = Nothing
 
+        ' A setting that writes its codes only to the customer master has no result table: the
+        ' chart stays empty.
+        If RFMTableName = "" Then Exit Sub
+
         ' Only cn.DB2 goes through ODBC; cn.DB2OleDb and every other kind use OleDb.
         If (FileType = CStr(cn.DB2)) Then
             conn = New System.Data.Odbc.OdbcConnection(setConnectionString)

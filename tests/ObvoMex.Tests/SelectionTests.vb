@@ -44,10 +44,12 @@ Public Class SelectionTests
         dbMainTableName(i) = "customers" : dbMainLinkField(i) = "customer_id" : dbCustomerNameField(i) = "customer_name"
         dbRFMField(i) = "rfm_code" : dbRankField(i) = "rank_code" : dbSelectField(i) = "select_flag"
         dbSubTableName(i) = "purchases" : dbSubLinkField(i) = "customer_id" : dbDateField(i) = "purchase_date" : dbMoneyField(i) = "amount"
-        dbRFMTableName(i) = "分析結果" : dbRFMLinkField(i) = "顧客ID" : dbRFMSettingIDField(i) = "設定名ID"
-        dbRFMDateField(i) = "分析日" : dbRFMField2(i) = "RFM値" : dbRankField2(i) = "ランク値"
-        dbDecileTableName(i) = "デシル分析結果" : dbDecileSettingIDField(i) = "設定名ID" : dbDecileDateField(i) = "分析日"
-        dbDecileSDateField(i) = "期間開始日" : dbDecileEDateField(i) = "期間終了日"
+        ' 設定画面は、チェックの外れた出力先の欄を空のまま保存する。
+        Dim toTable = output2 = "1", toDecile = decile = "1"
+        dbRFMTableName(i) = If(toTable, "分析結果", "") : dbRFMLinkField(i) = If(toTable, "顧客ID", "") : dbRFMSettingIDField(i) = If(toTable, "設定名ID", "")
+        dbRFMDateField(i) = If(toTable, "分析日", "") : dbRFMField2(i) = If(toTable, "RFM値", "") : dbRankField2(i) = If(toTable, "ランク値", "")
+        dbDecileTableName(i) = If(toDecile, "デシル分析結果", "") : dbDecileSettingIDField(i) = If(toDecile, "設定名ID", "") : dbDecileDateField(i) = If(toDecile, "分析日", "")
+        dbDecileSDateField(i) = If(toDecile, "期間開始日", "") : dbDecileEDateField(i) = If(toDecile, "期間終了日", "")
         chkRFM(i) = "1" : chkDecile(i) = decile
         OutputTable1(i) = output1 : OutputTable2(i) = output2
         For r = 1 To 5
