@@ -125,7 +125,9 @@ Partial Friend Class TopMain
 
         Try
             SelectID = CStr(DataGridView1.Rows(e.RowIndex).Cells(MainLinkField).Value)
-            ChartPersonal.ShowDialog()
+            Using f As New ChartPersonal
+                f.ShowDialog()
+            End Using
         Catch ex As Exception
         End Try
     End Sub

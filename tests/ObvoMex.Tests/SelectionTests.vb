@@ -1,4 +1,4 @@
-' セルの選択（セル・ランク・クリア）、閲覧表示、CSV出力、フラグ出力、顧客の詳細。
+﻿' セルの選択（セル・ランク・クリア）、閲覧表示、CSV出力、フラグ出力、顧客の詳細。
 ' 分析結果は SQL で用意する: customers.rfm_code と、AnalysisRule.8.vb が種類 "40" で作る
 ' 分析結果・デシル分析結果のテーブル。
 Imports System.IO
@@ -322,21 +322,24 @@ Public Class SelectionTests
         Try
             Click(main.btn(523))
             main.ToolStripButton3.PerformClick()
-            Dim row = ResultRows(main).Rows.Cast(Of DataRow)().ToList().FindIndex(Function(r) CInt(r("customer_id")) = 1020)
-            Dim shown As String = Nothing
-            Using d As New ModalDriver()
-                d.Then_(Sub(f)
-                            Dim p = CType(f, ChartPersonal)
-                            shown = p.CustomerName.Text & "|" & p.PurchaseCount.Text & "|" & p.PurchaseTotal.Text & "|" & p.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
-                            p.Close()
-                        End Sub)
-                GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).
-                    Invoke(main.DataGridView1, {New DataGridViewCellEventArgs(0, row)})
-            End Using
-            Assert.Equal("1020", SelectID)
-            Dim n = CInt(Scalar("SELECT COUNT(*) FROM purchases WHERE customer_id = 1020"))
-            Dim total = Scalar("SELECT SUM(amount) FROM purchases WHERE customer_id = 1020").ToString()
-            Assert.Equal(CStr(Scalar("SELECT customer_name FROM customers WHERE customer_id = 1020")) & "|" & n & "回|" & total & "円|" & n, shown)
+            Dim ids = ResultRows(main).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("customer_id"))).ToList()
+            ' 二人目は一人目を閉じたあと、同じ実行の中で開く
+            For Each id In {1020, ids.First(Function(i) i <> 1020)}
+                Dim shown As String = Nothing
+                Using d As New ModalDriver()
+                    d.Then_(Sub(f)
+                                Dim p = CType(f, ChartPersonal)
+                                shown = p.CustomerName.Text & "|" & p.PurchaseCount.Text & "|" & p.PurchaseTotal.Text & "|" & p.DataGridView1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+                                p.Close()
+                            End Sub)
+                    GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).
+                        Invoke(main.DataGridView1, {New DataGridViewCellEventArgs(0, ids.IndexOf(id))})
+                End Using
+                Assert.Equal(CStr(id), SelectID)
+                Dim n = CInt(Scalar("SELECT COUNT(*) FROM purchases WHERE customer_id = " & id))
+                Dim total = Scalar("SELECT SUM(amount) FROM purchases WHERE customer_id = " & id).ToString()
+                Assert.Equal(CStr(Scalar("SELECT customer_name FROM customers WHERE customer_id = " & id)) & "|" & n & "回|" & total & "円|" & n, shown)
+            Next
         Finally
             main.Dispose()
         End Try
