@@ -61,8 +61,9 @@ Partial Friend Class AnalysisRule
             db_odbcCmd.Connection = db_odbcCn
             db_odbcCn.Open()
         Catch ex As Exception
-            ' A failed open returns with no message. The wait cursor has not been set yet, so it
+            ' A failed open shows a message and returns. The wait cursor has not been set yet, so it
             ' does not need to be reset.
+            MessageBox.Show("データベースに接続できませんでした。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Return   ''エラーならば終了する
         End Try
 
@@ -89,11 +90,11 @@ Partial Friend Class AnalysisRule
                     ' Bands 2 to 4 run from one above the lower border to the upper border,
                     ' inclusive. For example, F3 = 5 and F4 = 10 give BETWEEN 6 AND 10. Band 1 is
                     ' at most F1, and band 5 is F5 or more.
-                    Sql3 = "(FrequencyCount BETWEEN " & CStr(CDbl(borderF3.Text) + 1) & " AND " & Val(borderF4.Text) & ")"
+                    Sql3 = "(FrequencyCount BETWEEN " & CStr(Val(borderF3.Text) + 1) & " AND " & Val(borderF4.Text) & ")"
                 Case 3
-                    Sql3 = "(FrequencyCount BETWEEN " & CStr(CDbl(borderF2.Text) + 1) & " AND " & Val(borderF3.Text) & ")"
+                    Sql3 = "(FrequencyCount BETWEEN " & CStr(Val(borderF2.Text) + 1) & " AND " & Val(borderF3.Text) & ")"
                 Case 2
-                    Sql3 = "(FrequencyCount BETWEEN " & CStr(CDbl(borderF1.Text) + 1) & " AND " & Val(borderF2.Text) & ")"
+                    Sql3 = "(FrequencyCount BETWEEN " & CStr(Val(borderF1.Text) + 1) & " AND " & Val(borderF2.Text) & ")"
                 Case 1
                     Sql3 = "FrequencyCount <= " & Val(borderF1.Text)
                 Case 0
@@ -217,7 +218,7 @@ Partial Friend Class AnalysisRule
 
         ' The bands need M5 > M4 > M3 > M2 > M1 strictly. M1 is read with CDbl, while the others
         ' are read with Val.
-        If Val(borderM5.Text) > Val(borderM4.Text) And Val(borderM4.Text) > Val(borderM3.Text) And Val(borderM3.Text) > Val(borderM2.Text) And Val(borderM2.Text) > CDbl(borderM1.Text) Then
+        If Val(borderM5.Text) > Val(borderM4.Text) And Val(borderM4.Text) > Val(borderM3.Text) And Val(borderM3.Text) > Val(borderM2.Text) And Val(borderM2.Text) > Val(borderM1.Text) Then
         Else
             MessageBox.Show("M5～M1のいずれかの設定値の大小関係が正しくありません。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Exit Sub
@@ -235,6 +236,7 @@ Partial Friend Class AnalysisRule
             db_odbcCmd.Connection = db_odbcCn
             db_odbcCn.Open()
         Catch ex As Exception
+            MessageBox.Show("データベースに接続できませんでした。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Return   ''エラーならば終了する
         End Try
 
@@ -257,11 +259,11 @@ Partial Friend Class AnalysisRule
                     Sql3 = "MonetarySum >= " & Val(borderM5.Text)
                 Case 4
                     ' For example, M3 = 10000 and M4 = 50000 give BETWEEN 10001 AND 50000.
-                    Sql3 = "(MonetarySum BETWEEN " & CStr(CDbl(borderM3.Text) + 1) & " AND " & Val(borderM4.Text) & ")"
+                    Sql3 = "(MonetarySum BETWEEN " & CStr(Val(borderM3.Text) + 1) & " AND " & Val(borderM4.Text) & ")"
                 Case 3
-                    Sql3 = "(MonetarySum BETWEEN " & CStr(CDbl(borderM2.Text) + 1) & " AND " & Val(borderM3.Text) & ")"
+                    Sql3 = "(MonetarySum BETWEEN " & CStr(Val(borderM2.Text) + 1) & " AND " & Val(borderM3.Text) & ")"
                 Case 2
-                    Sql3 = "(MonetarySum BETWEEN " & CStr(CDbl(borderM1.Text) + 1) & " AND " & Val(borderM2.Text) & ")"
+                    Sql3 = "(MonetarySum BETWEEN " & CStr(Val(borderM1.Text) + 1) & " AND " & Val(borderM2.Text) & ")"
                 Case 1
                     Sql3 = "MonetarySum <= " & Val(borderM1.Text)
                 Case 0
