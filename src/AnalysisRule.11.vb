@@ -93,8 +93,9 @@ Partial Friend Class AnalysisRule
             dbCommand.Connection = dbConnection
             dbConnection.Open()
         Catch ex As Exception
-            ' An open failure ends the check without a message. The wait cursor is set only after
+            ' An open failure ends the check after showing the error. The wait cursor is set only after
             ' this block, so this early exit leaves the cursor unchanged.
+            MessageBox.Show("データベースに接続できませんでした。" & vbCrLf & ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
@@ -319,9 +320,9 @@ Partial Friend Class AnalysisRule
     End Sub
 
     Private Sub RankSampleButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RankSampleButton.Click
-        ' Only Cancel stops here. Yes and No both go on to replace the rank settings.
+        ' Only Yes goes on to replace the rank settings. No and Cancel both stop here.
         If MessageBox.Show("現在のランク設定をクリアしてサンプル設定値に変更してよろしいですか", _AssemblyName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) _
-         = Windows.Forms.DialogResult.Cancel Then
+         <> Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
 
