@@ -61,7 +61,7 @@ Partial Friend Class AnalysisRule
         ' Type codes: 0 and 1 need only a file name, with the password optional. 20 needs a server
         ' and a database. 21 also needs a user ID and password. 30, 40, 41, 50 and 51 need a
         ' server, user ID and password but no database name.
-        Select Case dbFileType.Text
+        Select Case Val(dbFileType.Text)
 
             Case 0, 1
                 If String.IsNullOrEmpty(dbFileName.Text) = True Then InputDataCheckFlag = 1
