@@ -215,7 +215,7 @@ Partial Class AnalysisRule
         Me._RLabel_8.Cursor = System.Windows.Forms.Cursors.Default
         Me._RLabel_8.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._RLabel_8.ForeColor = System.Drawing.SystemColors.ControlText
-        Me._RLabel_8.Location = New System.Drawing.Point(0, 0)
+        Me._RLabel_8.Location = New System.Drawing.Point(728, 72)
         Me._RLabel_8.Name = "_RLabel_8"
         Me._RLabel_8.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me._RLabel_8.Size = New System.Drawing.Size(40, 18)
