@@ -230,7 +230,7 @@ Partial Friend Class AnalysisRule
             dbCommand.CommandText = dbOpenFile
             dbReader = dbCommand.ExecuteReader
             ' The list is cleared only after the reader opens. If the connection or query fails,
-            ' the list keeps its earlier items and no message is shown.
+            ' the list is cleared in the handler below and the error is shown.
             dbMainLinkField.Items.Clear()
             For dbIndex = 0 To dbReader.FieldCount - 1
                 dbMainLinkField.Items.Add(dbReader.GetName(dbIndex))
@@ -239,7 +239,11 @@ Partial Friend Class AnalysisRule
             dbConnect.Close()
 
         Catch dbErrors As Exception
-
+            dbMainLinkField.Items.Clear()
+            MessageBox.Show(dbErrors.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbCommand Is Nothing Then dbCommand.Dispose()
+            If Not dbConnect Is Nothing Then dbConnect.Dispose()
         End Try
     End Sub
 
@@ -272,7 +276,11 @@ Partial Friend Class AnalysisRule
             dbConnect.Close()
 
         Catch dbErrors As Exception
-
+            dbCustomerNameField.Items.Clear()
+            MessageBox.Show(dbErrors.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbCommand Is Nothing Then dbCommand.Dispose()
+            If Not dbConnect Is Nothing Then dbConnect.Dispose()
         End Try
 
     End Sub
@@ -306,7 +314,11 @@ Partial Friend Class AnalysisRule
             dbConnect.Close()
 
         Catch dbErrors As Exception
-
+            dbRFMField.Items.Clear()
+            MessageBox.Show(dbErrors.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbCommand Is Nothing Then dbCommand.Dispose()
+            If Not dbConnect Is Nothing Then dbConnect.Dispose()
         End Try
 
     End Sub
@@ -340,7 +352,11 @@ Partial Friend Class AnalysisRule
             dbConnect.Close()
 
         Catch dbErrors As Exception
-
+            dbRankField.Items.Clear()
+            MessageBox.Show(dbErrors.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbCommand Is Nothing Then dbCommand.Dispose()
+            If Not dbConnect Is Nothing Then dbConnect.Dispose()
         End Try
 
     End Sub
