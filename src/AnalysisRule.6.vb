@@ -115,7 +115,7 @@ Partial Friend Class AnalysisRule
     '
     '------------------------------------------------------------------
     Private Sub getdbTableName(ByRef TargetComboBox As System.Windows.Forms.ComboBox)
-        Dim con As System.Data.OleDb.OleDbConnection
+        Dim con As System.Data.OleDb.OleDbConnection = Nothing
         Dim row As DataRow
         Dim tbl As DataTable
 
@@ -158,6 +158,9 @@ Partial Friend Class AnalysisRule
 
 
         Catch ex As Exception
+            If con IsNot Nothing Then
+                con.Dispose()
+            End If
 
             MessageBox.Show("データベースに接続できません。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
