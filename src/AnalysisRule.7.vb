@@ -248,9 +248,9 @@ Partial Friend Class AnalysisRule
         Dim i As Integer, dbCmd As DbCommand
         Dim dbCon As DbConnection
         Dim dbRead As DbDataReader
-        ' Every error is swallowed, including a failed connection, a missing table or an empty
-        ' table name, and no message is shown. Open and ExecuteReader run before Clear, so if
-        ' either fails the list keeps its previous items.
+        ' Every error, including a failed connection, a missing table or an empty table name,
+        ' is shown in a message. Open and ExecuteReader run before Clear, so if either fails the
+        ' list keeps its previous items.
         Try
             dbCon = Nothing 'SQL構文を作成
             ' This is an exact text comparison, unlike the Val used by the checks. Any other text,
@@ -285,7 +285,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -322,7 +325,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -360,7 +366,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -397,7 +406,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -434,7 +446,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -471,7 +486,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -508,7 +526,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -546,7 +567,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
@@ -583,7 +607,10 @@ Partial Friend Class AnalysisRule
             dbCon.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If Not dbRead Is Nothing Then dbRead.Close()
+            If Not dbCon Is Nothing Then dbCon.Close()
         End Try
     End Sub
 
