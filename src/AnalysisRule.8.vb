@@ -454,8 +454,8 @@ Handles OutputTable2.CheckStateChanged
             End If
         End If
 
-        ' Any failure, such as a connection error or an existing table, leaves silently without
-        ' filling in the field names. Only the MySQL statement uses IF NOT EXISTS, so running it
+        ' Any failure, such as a connection error or an existing table, shows the error and leaves
+        ' without filling in the field names. Only the MySQL statement uses IF NOT EXISTS, so running it
         ' again fails in every other dialect.
         Try
             cm.Connection = cn
@@ -509,7 +509,10 @@ Handles OutputTable2.CheckStateChanged
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
+        Finally
+            cn.Dispose()
         End Try
         '作成したテーブルから使用するテーブル名を設定
         dbRFMTableName.Text = "分析結果"
@@ -549,7 +552,7 @@ Handles OutputTable2.CheckStateChanged
 
             ' データベースタイプの表示
             Select Case dbFileType.Text
-                ' The ratio columns are int in Access and SQL Server, so they cannot hold a
+                ' The ratio columns are floating-point in Access and SQL Server, so they can hold a
                 ' fractional ratio such as 12.5.
                 Case "0", "1"
                     tsql = "CREATE TABLE デシル分析結果 " &
@@ -560,8 +563,8 @@ Handles OutputTable2.CheckStateChanged
                     "デシル区分 int NULL, " &
                     "顧客数 int NULL, " &
                     "購買額小計 int NULL, " &
-                    "構成比率 int NULL, " &
-                    "累積比率 int NULL)"
+                    "構成比率 Double NULL, " &
+                    "累積比率 Double NULL)"
 
                 Case "20", "21" 'sql server
                     tsql = "CREATE TABLE [dbo].[デシル分析結果](" &
@@ -572,8 +575,8 @@ Handles OutputTable2.CheckStateChanged
                     "[デシル区分] [int] NULL, " &
                     "[顧客数] [int] NULL, " &
                     "[購買額小計] [int] NULL, " &
-                    "[構成比率] [int] NULL, " &
-                    "[累積比率] [int] NULL" &
+                    "[構成比率] [float] NULL, " &
+                    "[累積比率] [float] NULL" &
                     ") ON [PRIMARY]"
 
                 ' NUMBER(2) allows decile codes up to 99. The ratio columns use NUMBER without
@@ -590,7 +593,7 @@ Handles OutputTable2.CheckStateChanged
                     "構成比率 NUMBER, " &
                     "累積比率 NUMBER)"
 
-                ' The ratios are DOUBLE here, unlike the int columns of Access and SQL Server.
+                ' The ratios are DOUBLE here, like the floating-point columns of Access and SQL Server.
                 Case "40" 'MySQL
                     tsql = "CREATE TABLE IF NOT EXISTS `デシル分析結果` (" &
                     "`設定名ID` INT, " &
@@ -611,7 +614,10 @@ Handles OutputTable2.CheckStateChanged
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
+        Finally
+            cn.Dispose()
         End Try
         '作成したテーブルから使用するテーブル名を設定
         dbDecileTableName.Text = "デシル分析結果"
