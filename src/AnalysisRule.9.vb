@@ -57,7 +57,7 @@ Partial Friend Class AnalysisRule
 		
 		'購買履歴ファイルを取り扱う為のコマンド＆コネクション生成
         Connection = Nothing
-        ' If the connection cannot be opened, the click ends with no message. The wait cursor is
+        ' If the connection cannot be opened, an error message is shown and the click ends. The wait cursor is
         ' set only after this point, so nothing needs restoring here.
         Try
             ' Only type 40 opens an ODBC connection. Every other type, including 41, goes through
@@ -72,6 +72,7 @@ Partial Friend Class AnalysisRule
             Command.Connection = Connection
             Connection.Open()
         Catch excep As Exception
+            MessageBox.Show("購買履歴データベースに接続できませんでした。" & vbCrLf & excep.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
@@ -94,15 +95,15 @@ Partial Friend Class AnalysisRule
 							' 90, R5 covers the last 30 days up to today. R4 covers from 90 days
 							' back to just before 30 days back. R1 takes everything at or before
 							' R1 days back.
-							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "# AND DateFieldMax <= #" & Today & "#) "
+							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "# AND DateFieldMax <= #" & Today & "#) "
 						Case 4 'R4のチェック
-							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "# AND DateFieldMax < #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "#) "
+							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "# AND DateFieldMax < #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "#) "
 						Case 3 'R3のチェック
-							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "# AND DateFieldMax <  #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "#) "
+							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "# AND DateFieldMax <  #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "#) "
 						Case 2 'R2のチェック
-							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR2.Text)) & "# AND DateFieldMax <  #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "#) "
+							Compare = "(DateFieldMax >= #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR2.Text)) & "# AND DateFieldMax <  #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "#) "
 						Case 1 'R1のチェック
-							Compare = "DateFieldMax <= #" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR1.Text)) & "#"
+							Compare = "DateFieldMax <= #" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR1.Text)) & "#"
 						Case 0 'R0のチェック
 							Compare = "DateFieldMax Is Not Null"
 					End Select
@@ -114,15 +115,15 @@ Partial Friend Class AnalysisRule
 				Case CStr(20), CStr(21)
 					Select Case i
 						Case 5 'R5のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
 						Case 4 'R4のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "') "
 						Case 3 'R3のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "') "
 						Case 2 'R2のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "') "
 						Case 1 'R1のチェック
-							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR1.Text)) & "'"
+							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR1.Text)) & "'"
 						Case 0 'R0のチェック
 							Compare = "DateFieldMax Is Not Null"
 					End Select
@@ -131,15 +132,15 @@ Partial Friend Class AnalysisRule
 				Case CStr(30)
 					Select Case i
 						Case 5 'R5のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
 						Case 4 'R4のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "') "
 						Case 3 'R3のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "') "
 						Case 2 'R2のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "') "
 						Case 1 'R1のチェック
-							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR1.Text)) & "'"
+							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR1.Text)) & "'"
 						Case 0 'R0のチェック
 							Compare = "DateFieldMax Is Not Null"
 					End Select
@@ -148,15 +149,15 @@ Partial Friend Class AnalysisRule
 				Case CStr(40), CStr(41)
 					Select Case i
 						Case 5 'R5のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
 						Case 4 'R4のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "') "
 						Case 3 'R3のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "') "
 						Case 2 'R2のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "') "
 						Case 1 'R1のチェック
-							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR1.Text)) & "'"
+							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR1.Text)) & "'"
 						Case 0 'R0のチェック
 							Compare = "DateFieldMax Is Not Null"
 					End Select
@@ -166,15 +167,15 @@ Partial Friend Class AnalysisRule
 					' 2014/1/19 Firebirdデータベースの追加
 					Select Case i
 						Case 5 'R5のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "' AND DateFieldMax <= '" & Today & "') "
 						Case 4 'R4のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR5.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR5.Text)) & "') "
 						Case 3 'R3のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR4.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR4.Text)) & "') "
 						Case 2 'R2のチェック
-							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR3.Text)) & "') "
+							Compare = "(DateFieldMax >= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR2.Text)) & "' AND DateFieldMax < '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR3.Text)) & "') "
 						Case 1 'R1のチェック
-							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - CDbl(borderR1.Text)) & "'"
+							Compare = "DateFieldMax <= '" & System.DateTime.FromOADate(Today.ToOADate - Val(borderR1.Text)) & "'"
 						Case 0 'R0のチェック
 							Compare = "DateFieldMax Is Not Null"
 					End Select
