@@ -90,7 +90,11 @@ Public Class ChartDecile
 
         ' The grid binds to the table by name and the chart uses Tables(0). They agree because
         ' "d1" is the only table ever filled.
-        dtAD1.Fill(dtSetD1, "d1")
+        Try
+            dtAD1.Fill(dtSetD1, "d1")
+        Finally
+            objCon1.Dispose()
+        End Try
 
         'SQLの結果を結びつけ
         DataGridView1.DataSource = dtSetD1.Tables("d1")
@@ -171,9 +175,6 @@ Public Class ChartDecile
         If sDialog.ShowDialog() = DialogResult.OK Then
             fname = sDialog.FileName
 
-            ' Any existing file is removed so the export starts from an empty file.
-            System.IO.File.Delete(fname)
-
             Select Case FileType
 
                 Case 0, 1        'Access
@@ -228,15 +229,23 @@ Public Class ChartDecile
 
             End If
 
-            objCon.Open()
-            dtADa.Fill(dtSetD1, "d1")
+            Try
+                objCon.Open()
+                dtADa.Fill(dtSetD1, "d1")
 
-            ExportCSV(dtSetD1, "d1", fname) 'CSV出力
+                ' Any existing file is removed once the query has run, so the export starts from
+                ' an empty file.
+                System.IO.File.Delete(fname)
+                ExportCSV(dtSetD1, "d1", fname) 'CSV出力
+            Finally
+                objCon.Dispose()
+            End Try
 
         Else
             ' A cancelled dialog clears stFileName and returns before any export or completion
             ' message.
             stFileName = ""
+            sDialog.Dispose()
             Exit Sub
         End If
 
