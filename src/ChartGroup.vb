@@ -111,7 +111,7 @@ Public Class ChartGroup
                     If intIDFieldType = 0 Then
                         strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     Else
-                        strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( '" & strName & "' ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
+                        strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     End If
                 End If
             Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
@@ -232,6 +232,7 @@ Public Class ChartGroup
         ' ChartF and ChartM bind to those positions, so changing the SELECT order swaps the
         ' charts.
         DateCmd.Fill(dtSetG2, "g2")
+        CNN.Close()
 
         ' Mono は非表示タブ上のグリッドをウィンドウ作成時に再バインドし、AllCells の列幅計算で失敗するため先に作る
         Dim hGrid2 As IntPtr = DataGridView2.Handle
@@ -399,8 +400,7 @@ Public Class ChartGroup
         Next
 
         ' When OutputFlag is 1, the counts come from the main table grouped by RFMField instead of
-        ' the RFM table on the chart date. Only Access, Excel, MySQL and SQL Server have a query
-        ' in this branch.
+        ' the RFM table on the chart date. Every engine has a query in this branch.
         If OutputFlag = 1 Then
             '出力フラグが「1」(全件出力)の時
             Select Case FileType '//種類別にデータ抽出に使うSQL文を作成
@@ -408,7 +408,7 @@ Public Class ChartGroup
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) AS 顧客数 FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
                 Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) AS 顧客数 FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
-                Case Odbc.odbcSqlServer05
+                Case Odbc.odbcSqlServer05, Odbc.odbcPostgr, Odbc.Npgsql, Odbc.FileMaker9, Odbc.FileMaker10
                     strSQL = "SELECT " & RFMField & ",COUNT(*) AS 顧客数 FROM " & MainTableName & " GROUP BY " & RFMField & " Having (((" & RFMField & ") > 110))"
             End Select
         Else
@@ -470,6 +470,7 @@ Public Class ChartGroup
             Else
                 strFileName = ""
                 ' Cancelling leaves without exporting and without a message.
+                CNN.Close()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -483,9 +484,6 @@ Public Class ChartGroup
         Cursor.Current = Cursors.WaitCursor
 
         Try
-            ' ファイルが有った場合は削除する
-            System.IO.File.Delete(strFileName)
-
             ' データセットに情報を格納する
             If FileType = Odbc.odbcPostgr Then
                 cmd = New OdbcDataAdapter(strSQL, CNN)
@@ -493,6 +491,9 @@ Public Class ChartGroup
                 cmd = New OleDbDataAdapter(strSQL, CNN)
             End If
             cmd.Fill(ds, "Result")
+
+            ' ファイルが有った場合は削除する
+            System.IO.File.Delete(strFileName)
 
             ExportCSV(ds, "Result", strFileName)
         Catch ex As Exception
@@ -574,7 +575,7 @@ Public Class ChartGroup
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
                 Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
-                Case Odbc.odbcSqlServer05
+                Case Odbc.odbcSqlServer05, Odbc.odbcPostgr, Odbc.Npgsql, Odbc.FileMaker9, Odbc.FileMaker10
                     strSQL = "SELECT " & RFMField & ",COUNT(*) FROM " & MainTableName & " GROUP BY " & RFMField & " Having (((" & RFMField & ") > 110))"
             End Select
 
@@ -650,6 +651,8 @@ Public Class ChartGroup
                 strFileName = sfd.FileName
             Else
                 strFileName = ""
+                CNN.Close()
+                Cursor.Current = Cursors.Default
                 Exit Sub
             End If
         Catch ex As Exception
@@ -659,9 +662,6 @@ Public Class ChartGroup
         End Try
 
         Try
-            ' ファイルが有った場合は削除する
-            System.IO.File.Delete(strFileName)
-
             ' データセットに情報を格納する
             If FileType = Odbc.odbcPostgr Then
                 cmd = New OdbcDataAdapter(strSQL, CNN)
@@ -671,6 +671,9 @@ Public Class ChartGroup
             ' The trend table keeps the order date, R, F, M, and that becomes the column order of
             ' the CSV.
             cmd.Fill(ds, "Result")
+
+            ' ファイルが有った場合は削除する
+            System.IO.File.Delete(strFileName)
 
             ExportCSV(ds, "Result", strFileName)
         Catch ex As Exception
