@@ -130,6 +130,8 @@ Module ClassRegistry
             Else
                 getControlID = 1
             End If
+            '-- レジストリキーを閉じる --
+            regKey.Close()
 
         Catch ex As Exception
             Dim regKey As Microsoft.Win32.RegistryKey
@@ -635,6 +637,8 @@ Module ClassRegistry
             regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(regKeyName)
 
             getWindowPos = regKey.GetValue("WindowPos").ToString()
+            '-- レジストリキーを閉じる --
+            regKey.Close()
         Catch ex As System.NullReferenceException
             Dim regKey As Microsoft.Win32.RegistryKey
             regKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(regKeyName)
@@ -695,6 +699,7 @@ Module ClassRegistry
             ' contiguous from 0.
             If String.IsNullOrEmpty(AnalysisRuleName(i)) Then
                 ' データなしの場合はレジストリから削除
+                regKey.Close()
                 Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(regKeyName)
                 Exit For
             End If
