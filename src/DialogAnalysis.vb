@@ -73,6 +73,7 @@ Public Class DialogAnalysis
             myReader2.Close()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not conn Is Nothing Then
                 conn.Close()
