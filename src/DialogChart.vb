@@ -125,7 +125,7 @@ Public Class DialogChart
                 SQLtext = "SELECT " + DecileDateField + " As dt1, " + DecileSDateField + " As dt2, " + DecileEDateField + " As dt3 FROM " & DecileTableName & " WHERE " + DecileSettingIDField + "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC"
             Case CStr(30)
                 SQLtext = "SELECT " + DecileDateField + " As dt1, " + DecileSDateField + " As dt2, " + DecileEDateField + " As dt3 FROM " & DecileTableName & " WHERE " + DecileSettingIDField + "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC"
-            Case CStr(40)
+            Case CStr(40), CStr(41), CStr(50), CStr(51)
                 SQLtext = "SELECT " + DecileDateField + " As dt1, " + DecileSDateField + " As dt2, " + DecileEDateField + " As dt3 FROM " & DecileTableName & " WHERE " + DecileSettingIDField + "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC"
         End Select
 
