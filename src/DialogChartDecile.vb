@@ -89,6 +89,7 @@ Public Class DialogChartDecile
 
             DR1.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not (Con1 Is Nothing) Then
                 Con1.Close()
