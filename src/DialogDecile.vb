@@ -86,10 +86,13 @@ Public Class DialogDecile
 
         dbCommand.Connection = dbConnection
         dbConnection.Open()
-        dbCommand.CommandText = SQL
-        ' Count(*) is converted implicitly to Integer.
-        DecileCount = dbCommand.ExecuteScalar()
-        dbConnection.Close()
+        Try
+            dbCommand.CommandText = SQL
+            ' Count(*) is converted implicitly to Integer.
+            DecileCount = dbCommand.ExecuteScalar()
+        Finally
+            dbConnection.Close()
+        End Try
 
         ' The user is asked only when results for this period and Cid already exist. Answering No
         ' leaves the dialog open with nothing deleted.
@@ -133,8 +136,12 @@ Public Class DialogDecile
             ' The connection was closed after the count, so it is opened again here.
             dbCommand.Connection = dbConnection
             dbConnection.Open()
-            dbCommand.CommandText = SQL
-            dbCommand.ExecuteNonQuery()
+            Try
+                dbCommand.CommandText = SQL
+                dbCommand.ExecuteNonQuery()
+            Finally
+                dbConnection.Close()
+            End Try
         End If
 
         ' The old results are already deleted at this point. A return of 0 closes the dialog, and
@@ -170,7 +177,9 @@ Public Class DialogDecile
                 SQL = "SELECT " & DecileDateField & " As dt1, " & DecileSDateField & " As dt2, " & DecileEDateField & " As dt3 FROM [" & DecileTableName & "] WHERE " & DecileSettingIDField & "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC;"
             Case "30"
                 SQL = "SELECT " & DecileDateField & " As dt1, " & DecileSDateField & " As dt2, " & DecileEDateField & " As dt3 FROM " & DecileTableName & " WHERE " & DecileSettingIDField & "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC"
-            Case "40"
+            Case "40", "41"
+                SQL = "SELECT " & DecileDateField & " As dt1, " & DecileSDateField & " As dt2, " & DecileEDateField & " As dt3 FROM " & DecileTableName & " WHERE " & DecileSettingIDField & "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC"
+            Case "50", "51"
                 SQL = "SELECT " & DecileDateField & " As dt1, " & DecileSDateField & " As dt2, " & DecileEDateField & " As dt3 FROM " & DecileTableName & " WHERE " & DecileSettingIDField & "=" & Cid & " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField & " ORDER BY " & DecileDateField & " DESC"
         End Select
 
