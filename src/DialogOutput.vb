@@ -88,7 +88,7 @@ Public Class DialogOutput
 
                 ListView1.Items.Clear()
 
-                ' A NULL or non-date value throws inside the loop. The catch below swallows it, so
+                ' A NULL or non-date value throws inside the loop. The catch below reports it, and
                 ' only the rows read before it stay listed.
                 Do While dr.Read
                     Dim myDate As Date
@@ -103,6 +103,7 @@ Public Class DialogOutput
                 dr.Close()
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 If Not cnMain Is Nothing Then
                     cnMain.Close()
@@ -140,7 +141,7 @@ Public Class DialogOutput
                             " WHERE " & DecileSettingIDField & "=" & Cid &
                             " GROUP BY " & DecileDateField & ", " & DecileSDateField & ", " & DecileEDateField &
                             " ORDER BY " & DecileDateField & " DESC"
-                Case 40
+                Case 40, 41, 50, 51
                     sqlStr = "SELECT " & DecileDateField & " As dt1, " &
                             DecileSDateField & " As dt2, " &
                             DecileEDateField & " As dt3" &
@@ -190,6 +191,7 @@ Public Class DialogOutput
                 dr.Close()
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 If Not cnMain Is Nothing Then
                     cnMain.Close()
