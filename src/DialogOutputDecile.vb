@@ -26,6 +26,7 @@ Public Class DialogOutputDecile
             End If
             Me.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
 
         End Try
@@ -146,10 +147,11 @@ Public Class DialogOutputDecile
             dr1.Close()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             ' The connection is closed here even when the query or a row fails, and such errors
-            ' are not shown.
+            ' are shown to the user.
             If Not cn1 Is Nothing Then
                 cn1.Close()
             End If
