@@ -124,12 +124,12 @@ Public Class DialogRFM
                 OutputMode = 1  'csv
             End If
 
-            ' A parse failure here is swallowed, leaving the dialog open with no message.
+            ' A parse failure here leaves the dialog open and shows a message.
             dtmOutputDate = CDate(OutputDate.Text)
 
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show("選択された分析日を日付として読み取れません。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
