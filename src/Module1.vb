@@ -507,6 +507,7 @@ Module Module1
                     ' Only reached for j <= k < RuleCount, so k + 1 is at most RuleCount.
                     Case Is >= j                                    ' 行データの詰め
                         ConID(k) = ConID(k + 1)
+                        RuleDataCheck(k) = RuleDataCheck(k + 1)
                         AnalysisRuleName(k) = AnalysisRuleName(k + 1)
                         dbFileType(k) = dbFileType(k + 1)
                         dbFileName(k) = dbFileName(k + 1)
