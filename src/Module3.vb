@@ -60,10 +60,11 @@ Module Module3
         ' to, in Shift-JIS.
         Try
             'ファイルに書き込む
-            Dim Writer As New System.IO.StreamWriter(DataTarget, False, System.Text.Encoding.GetEncoding("shift-jis"))
-            Writer.Write(SB.ToString)
-            Writer.Flush()
-            Writer.Close()
+            Using Writer As New System.IO.StreamWriter(DataTarget, False, System.Text.Encoding.GetEncoding("shift-jis"))
+                Writer.Write(SB.ToString)
+                Writer.Flush()
+                Writer.Close()
+            End Using
         Catch ex As Exception
             '例外を呼び出し元へ送出する
             Throw ex
