@@ -17,6 +17,7 @@ Module Module6
         ' nothing.
         temp = toolbarStyle Or TBSTYLE_FLAT
         SendMessageLong(toolbarhWnd, TB_SETSTYLE, 0, temp)
+        Toolbar.RenderMode = ToolStripRenderMode.System
         Toolbar.Refresh()
     End Sub
 
