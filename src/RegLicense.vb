@@ -117,15 +117,18 @@ Partial Friend Class RegLicense
 
     Private Sub SendTest_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendTest_Button.Click
         Try
-            Dim msg As New MailMessage("sender@mail.example", "receiver@mail.example", "ユーザー登録テスト", "山田太郎")
-            Dim client As New SmtpClient
-            client.Host = "smtp.mail.example"
-            client.Credentials = New System.Net.NetworkCredential("<smtp-user>", "<smtp-password>")
-            client.Port = 587 'ポート番号
-            client.Send(msg)
-            msg.Dispose()
+            Using msg As New MailMessage("sender@mail.example", "receiver@mail.example", "ユーザー登録テスト", "山田太郎")
+                Using client As New SmtpClient
+                    client.Host = "smtp.mail.example"
+                    client.Credentials = New System.Net.NetworkCredential("<smtp-user>", "<smtp-password>")
+                    client.Port = 587 'ポート番号
+                    client.Send(msg)
+                    msg.Dispose()
+                End Using
+            End Using
         Catch ex As Exception
             'エラーとなった場合の処理
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
