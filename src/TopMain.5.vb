@@ -19,6 +19,7 @@ Partial Friend Class TopMain
 
         If StateRFM = 0 And StateDecile = 0 Then
             Call MessageBox.Show("分析設定でRFM分析・デシル分析が共に無効になっています。", _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         If OutputFlag = 1 And StateDecile = 0 Then
@@ -73,6 +74,7 @@ Partial Friend Class TopMain
             AnalysisTargetSelect()
 
         Catch ex As Exception
+            Call MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -327,10 +329,14 @@ Partial Friend Class TopMain
 
             cm.Connection = cn
             ' The connection is opened only for the count and is closed before any dialog appears.
-            cn.Open()
-            cm.CommandText = SQL
-            Count = cm.ExecuteScalar
-            cn.Close()
+            Try
+                cn.Open()
+                cm.CommandText = SQL
+                Count = cm.ExecuteScalar
+            Finally
+                cn.Close()
+                cm.Dispose()
+            End Try
 
             If Count = 0 Then
                 If MessageBox.Show("分析を開始してよろしいですか？", _AssemblyName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
