@@ -78,6 +78,7 @@ Partial Friend Class TopMain
         ' The connection is opened before the clear prompt, so it is already open whichever answer
         ' is given.
         Cnct1.Open()
+        Try
 
         'フラグ用フィールドのクリア　1998/3/14
 
@@ -320,8 +321,10 @@ Partial Friend Class TopMain
         Cmd1.CommandText = tmpSQLString
         Cmd1.ExecuteNonQuery()
 
+        Finally
         ' 回転の場所を解除する
         Cnct1.Close()
+        End Try
         ' The cursor is reset only after the statements have run, so this line is not reached if
         ' one of them throws.
         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -346,17 +349,19 @@ Partial Friend Class TopMain
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click, mnuTargetView.Click
         Try
-            ' Any exception is discarded without a message.
+            ' Any exception is shown in a message.
             AnalysisListView()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, mnuTargetExport.Click
         Try
-            ' Any exception from the export is discarded without a message.
+            ' Any exception from the export is shown in a message.
             AnalysisListExport()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
