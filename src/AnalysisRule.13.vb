@@ -153,6 +153,10 @@ Partial Friend Class AnalysisRule
 			dbConnection.Close()
 
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, _AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+		Finally
+			If Not dbReader Is Nothing Then dbReader.Close()
+			If Not dbConnection Is Nothing Then dbConnection.Close()
 		End Try
 
 	End Sub
