@@ -35,7 +35,7 @@ Partial Class DialogAnalysis
         '
         Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
         Me.ListView1.FullRowSelect = True
-        Me.ListView1.LabelEdit = True
+        Me.ListView1.LabelEdit = False
         Me.ListView1.LabelWrap = False
         Me.ListView1.Location = New System.Drawing.Point(11, 50)
         Me.ListView1.Margin = New System.Windows.Forms.Padding(3, 5, 3, 5)

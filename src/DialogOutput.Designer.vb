@@ -42,7 +42,7 @@ Partial Class DialogOutput
         '
         Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
         Me.ListView1.FullRowSelect = True
-        Me.ListView1.LabelEdit = True
+        Me.ListView1.LabelEdit = False
         Me.ListView1.LabelWrap = False
         Me.ListView1.Location = New System.Drawing.Point(3, 5)
         Me.ListView1.Margin = New System.Windows.Forms.Padding(3, 5, 3, 5)
@@ -121,7 +121,7 @@ Partial Class DialogOutput
         '
         Me.ListView2.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader2, Me.ColumnHeader3})
         Me.ListView2.FullRowSelect = True
-        Me.ListView2.LabelEdit = True
+        Me.ListView2.LabelEdit = False
         Me.ListView2.LabelWrap = False
         Me.ListView2.Location = New System.Drawing.Point(3, 5)
         Me.ListView2.Margin = New System.Windows.Forms.Padding(3, 5, 3, 5)
