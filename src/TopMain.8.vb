@@ -84,9 +84,6 @@ Partial Class TopMain
 
         If ViewOnly OrElse SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             CsvFile = SaveFileDialog1.FileName
-            ' The old file is removed first so the export starts from an empty file. File.Delete
-            ' does not throw when the path does not exist.
-            If Not ViewOnly Then File.Delete(CsvFile)
 
             tmpq = ""
 
@@ -317,6 +314,9 @@ Partial Class TopMain
             ' 閲覧表示（AnalysisListView）はここまで
             If ViewOnly Then Exit Sub
 
+            ' The old file is removed only now that the query has run, so the export starts from an
+            ' empty file. File.Delete does not throw when the path does not exist.
+            File.Delete(CsvFile)
             'CSV出力
             ExportCSV(dtSetResult, "Result", CsvFile)
 
