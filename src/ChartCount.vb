@@ -252,9 +252,6 @@ Public Class ChartCount
 			PathName = sf.FileName
 			sf.Dispose()
 
-			'ファイルが存在していればいったん消しておく（*^_^*）
-			System.IO.File.Delete(PathName)
-
 			myConnection = Nothing
 			If FileType = "40" Then
 				myConnection = New OdbcConnection(setConnectionString())
@@ -266,6 +263,8 @@ Public Class ChartCount
 			myConnection.Open()
 			ds.Clear()
 			myCommand.Fill(ds, "RFM")
+			'ファイルが存在していればいったん消しておく（*^_^*）
+			System.IO.File.Delete(PathName)
 			Module3.ExportCSV(ds, "RFM", PathName)
 		Else
 			'キャンセルされたころ
