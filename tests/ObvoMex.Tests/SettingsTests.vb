@@ -91,9 +91,11 @@ Public Class SettingsTests
                                  r.TabControl1.SelectedTab = r.TabPage2
                                  r.RankSampleButton.PerformClick()
                                  ClickCell(r, r.Option1, 111)
+                                 r.RankSampleButton.PerformClick()
                                  r.OK_Button.PerformClick()
                              End Sub))
             d.Answer(DialogResult.Yes)      ' サンプル設定に変更してよろしいですか
+            d.Answer(DialogResult.No)       ' the same again, refused: 111 keeps the clicked rank
             d.Answer(DialogResult.Yes)      ' 設定が完了していませんが、この状態で保存しますか
             main.mnuSetRule.PerformClick()
             Assert.Equal(0, d.Pending)
@@ -184,7 +186,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub DeleteMovesTheLaterSettingsWithTheirGridsAndIds()
         FillTestSlot(0, "A") : SetGrid(0, 1)
-        FillTestSlot(1, "B") : SetGrid(1, 2)
+        FillTestSlot(1, "B") : SetGrid(1, 2) : RuleDataCheck(1) = "1"     ' B 未完, C 完了
         FillTestSlot(2, "C") : SetGrid(2, 3)
         Dim gridA = Grid(0), gridC = Grid(2)
         Using d As New ModalDriver()
@@ -279,7 +281,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub DialogListsTablesAndFieldsFromTheDatabaseAndCountsTheBorders()
         LoadSampleDb()
-        Dim tables As String() = Nothing, fields As String() = Nothing, counts As String() = Nothing
+        Dim tables As String() = Nothing, fields As String() = Nothing, counts As String() = Nothing, unitCounts As String() = Nothing
         Using d As New ModalDriver()
             d.Then_(InList(Sub(l) l.NewRuleButton.PerformClick()))
             d.Then_(InDialog(Sub(r)
@@ -298,6 +300,15 @@ Public Class SettingsTests
                                  r.FrequencyCheck.PerformClick()
                                  r.MonetaryCheck.PerformClick()
                                  counts = {r.FCount(5).Text, r.FCount(3).Text, r.MCount(5).Text, r.MCount(1).Text}
+                                 ' a unit typed after a border counts as the number before it
+                                 r.borderF1.Text = "1回" : r.borderM1.Text = "5000円"
+                                 Try
+                                     r.FrequencyCheck.PerformClick()
+                                     r.MonetaryCheck.PerformClick()
+                                     unitCounts = {r.FCount(5).Text, r.FCount(3).Text, r.MCount(5).Text, r.MCount(1).Text}
+                                 Catch ex As Exception
+                                     unitCounts = {ex.Message}       ' (fails below instead of leaving the dialog open)
+                                 End Try
                                  r.Cancel.PerformClick()
                              End Sub))
             main.mnuSetRule.PerformClick()
@@ -305,6 +316,7 @@ Public Class SettingsTests
         Assert.Equal({"customers", "purchases"}, tables)
         Assert.Equal({"customer_id", "customer_name", "rfm_code", "rank_code", "select_flag"}, fields)
         Assert.Equal({"34件  60.7%", "14件  25.0%", "26件  46.4%", "5件  8.9%"}, counts)
+        Assert.Equal(counts, unitCounts)
         Assert.Equal(-1, RuleCount)
     End Sub
 
