@@ -9,7 +9,7 @@ Partial Friend Class TopMain
 
     '''<summary>
     '''選択中の分析設定でRFM分析を行う。購買履歴を顧客ごとに集計し（最終購買日・購買回数・購買金額合計）、
-    '''分析設定のチェックボタン（AnalysisRule.9.vb, AnalysisRule.10.vb）と同じ区分でR・F・Mを1～5に分け、
+    '''分析設定のチェックボタン（AnalysisRule.RecencyCheck.vb, AnalysisRule.FrequencyMonetaryCheck.vb）と同じ区分でR・F・Mを1～5に分け、
     '''RFM値（R*100+F*10+M）とランク a(R,F,M,設定番号) を出力先に書き込む。
     '''どの区分にも入らない顧客（閾値の間の隙間）は分析対象外とし、RFM値を書き込まない。
     '''</summary>
@@ -61,7 +61,7 @@ Partial Friend Class TopMain
                 SQL = "SELECT " & SubLinkField & " AS CustomerID, MAX(DATE(" & Trim(DateField) & ")) AS DateFieldMax, COUNT(*) AS FrequencyCount, SUM(" & Trim(MoneyField) & ") AS MonetarySum FROM " & Trim(SubTableName) & " WHERE " & DateField & " >= ? AND " & DateField & " < ? AND " & MoneyField & " >= 0 GROUP BY " & SubLinkField
         End Select
 
-        ' フィールド名の囲み: Access・SQL Serverは[ ]、その他はそのまま（TopMain.9.vb と同じ）
+        ' フィールド名の囲み: Access・SQL Serverは[ ]、その他はそのまま（TopMain.TargetSelect.vb と同じ）
         Select Case FileType
             Case "0", "1", "20", "21"
                 LB = "["

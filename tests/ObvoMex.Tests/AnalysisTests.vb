@@ -11,7 +11,7 @@ Public Class AnalysisTests
     Public Sub New()
         ResetRegistry()
         LoadSampleDb()
-        ' The RFM result table as the setting editor creates it for type "40" (AnalysisRule.8.vb)
+        ' The RFM result table as the setting editor creates it for type "40" (AnalysisRule.LoadAndResultTables.vb)
         Using cn = OpenTestDb()
             Exec(cn, "CREATE TABLE IF NOT EXISTS `分析結果` (`顧客ID` INT, `設定名ID` INT, `分析日` DATE, `RFM値` INT NULL, `ランク値` CHAR( 1 ) NULL ) COMMENT = '分析結果出力テーブル';")
         End Using

@@ -1,5 +1,5 @@
 ﻿' セルの選択（セル・ランク・クリア）、閲覧表示、CSV出力、フラグ出力、顧客の詳細。
-' 分析結果は SQL で用意する: customers.rfm_code と、AnalysisRule.8.vb が種類 "40" で作る
+' 分析結果は SQL で用意する: customers.rfm_code と、AnalysisRule.LoadAndResultTables.vb が種類 "40" で作る
 ' 分析結果・デシル分析結果のテーブル。
 Imports System.IO
 Imports System.Reflection
