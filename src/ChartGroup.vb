@@ -22,14 +22,17 @@ Public Class ChartGroup
     Dim dtSetG1 As New DataSet("g1")
     Dim dtSetG2 As New DataSet("g2")
 
-    ''' <summary>The program's FileType codes of the database kinds; odbcPostgr (40) is the ODBC one.</summary>
-    Private Enum Odbc
-        Access = 0
-        Excel = 1
-        odbcMySQL41 = 20
-        odbcMySQL5 = 21
-        odbcSqlServer05 = 30
-        odbcPostgr = 40
+    ''' <summary>
+    ''' The program's FileType codes of the database kinds, named as the setting editor lists them;
+    ''' MySqlOdbc (40) is the ODBC one.
+    ''' </summary>
+    Private Enum DatabaseType
+        Access2000 = 0
+        Access2007 = 1
+        SqlServerNT = 20
+        SqlServerAuth = 21
+        Oracle = 30
+        MySqlOdbc = 40
         Npgsql = 41
         FileMaker9 = 50
         FileMaker10 = 51
@@ -52,7 +55,7 @@ Public Class ChartGroup
         Dim strName As String
 
         '■データベースを開く
-        If FileType = Odbc.odbcPostgr Then
+        If FileType = DatabaseType.MySqlOdbc Then
             CNN = New OdbcConnection(setConnectionString)
         Else
             CNN = New OleDbConnection(setConnectionString)
@@ -87,16 +90,16 @@ Public Class ChartGroup
 
         Select Case FileType '//種類別にデータ抽出に使うSQL文を作成
 
-            ' Access and Excel need date literals wrapped in #. The other engines receive the date
+            ' Access needs date literals wrapped in #. The other engines receive the date
             ' as a quoted string, so the text form of dtmChartDate must be one the database
             ' accepts.
-            Case Odbc.Access, Odbc.Excel
+            Case DatabaseType.Access2000, DatabaseType.Access2007
                 ' With no code selected, the count takes every code above 110, which covers all
                 ' three-digit codes from 111 upward. The trend then averages every row under this
                 ' setting ID.
                 If strALL = "" Then
                     strCountSQL = "SELECT [" & RFMField2 & "] AS [RFM値],COUNT(*) AS [顧客数] FROM [" & Trim(RFMTableName) & "] WHERE (([" & RFMDateField & "]=#" & dtmChartDate & "#) AND (([" & RFMField2 & "]) > 110) AND " & RFMSettingIDField & "=" & Cid & ") GROUP BY [" & RFMField2 & "] ORDER BY [" & RFMField2 & "]"
-                    ' Access and Excel take R, F and M as the first, middle and last characters of
+                    ' Access takes R, F and M as the first, middle and last characters of
                     ' the code, so 345 gives 3, 4 and 5. This works only while every code has
                     ' exactly three digits.
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " GROUP BY [" & RFMDateField & "] ORDER BY [" & RFMDateField & "];"
@@ -114,10 +117,10 @@ Public Class ChartGroup
                         strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     End If
                 End If
-            Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
+            Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                 If strALL = "" Then
                     strCountSQL = "SELECT " & RFMField2 & " AS [RFM値],COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND ((" & RFMField2 & ") > 110) AND " & RFMSettingIDField & "=" & Cid & ") GROUP BY " & RFMField2 & " ORDER BY " & RFMField2
-                    ' Engines other than Access and Excel split the three-digit code by
+                    ' Engines other than Access split the three-digit code by
                     ' arithmetic. For 345, FLOOR(345*0.01)=3 is R, FLOOR((345-300)*0.1)=4 is F,
                     ' and 345-FLOOR(34.5)*10=5 is M. Each average is rounded to three decimals.
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
@@ -127,7 +130,7 @@ Public Class ChartGroup
                     strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=" & Cid & ")"
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                 End If
-            Case Odbc.odbcSqlServer05
+            Case DatabaseType.Oracle
                 If strALL = "" Then
                     strCountSQL = "SELECT " & RFMField2 & " AS RFM値,COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND ((" & RFMField2 & ") > 110) AND " & RFMSettingIDField & "=" & Cid & ") GROUP BY " & RFMField2 & " ORDER BY " & RFMField2 & ""
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
@@ -137,7 +140,7 @@ Public Class ChartGroup
                     strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=" & Cid & ")"
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                 End If
-            Case Odbc.odbcPostgr, Odbc.Npgsql
+            Case DatabaseType.MySqlOdbc, DatabaseType.Npgsql
                 If strALL = "" Then
                     strCountSQL = "SELECT " & RFMField2 & " AS RFM値,COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND ((" & RFMField2 & ") > 110) AND " & RFMSettingIDField & "=" & Cid & ") GROUP BY " & RFMField2 & " ORDER BY " & RFMField2 & ""
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
@@ -147,7 +150,7 @@ Public Class ChartGroup
                     strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=" & Cid & ")"
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                 End If
-            Case Odbc.FileMaker9, Odbc.FileMaker10
+            Case DatabaseType.FileMaker9, DatabaseType.FileMaker10
                 If strALL = "" Then
                     strCountSQL = "SELECT " & RFMField2 & " AS RFM値,COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND ((" & RFMField2 & ") > 110) AND " & RFMSettingIDField & "=" & Cid & ") GROUP BY " & RFMField2 & " ORDER BY " & RFMField2 & ""
                     strDateSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=" & Cid & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
@@ -161,7 +164,7 @@ Public Class ChartGroup
 
         '//RFM値別顧客数グラフ設定
         dtSetG1.Clear()
-        If FileType = Odbc.odbcPostgr Then
+        If FileType = DatabaseType.MySqlOdbc Then
             CntCmd = New OdbcDataAdapter(strCountSQL, CNN)
             DateCmd = New OdbcDataAdapter(strDateSQL, CNN)
         Else
@@ -368,7 +371,7 @@ Public Class ChartGroup
         ds = New DataSet("Result")
 
         '■データベースを開く
-        If FileType = Odbc.odbcPostgr Then
+        If FileType = DatabaseType.MySqlOdbc Then
             CNN = New OdbcConnection(setConnectionString)
         Else
             CNN = New OleDbConnection(setConnectionString)
@@ -404,17 +407,17 @@ Public Class ChartGroup
         If OutputFlag = 1 Then
             '出力フラグが「1」(全件出力)の時
             Select Case FileType '//種類別にデータ抽出に使うSQL文を作成
-                Case Odbc.Access, Odbc.Excel
+                Case DatabaseType.Access2000, DatabaseType.Access2007
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) AS 顧客数 FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
-                Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
+                Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) AS 顧客数 FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
-                Case Odbc.odbcSqlServer05, Odbc.odbcPostgr, Odbc.Npgsql, Odbc.FileMaker9, Odbc.FileMaker10
+                Case DatabaseType.Oracle, DatabaseType.MySqlOdbc, DatabaseType.Npgsql, DatabaseType.FileMaker9, DatabaseType.FileMaker10
                     strSQL = "SELECT " & RFMField & ",COUNT(*) AS 顧客数 FROM " & MainTableName & " GROUP BY " & RFMField & " Having (((" & RFMField & ") > 110))"
             End Select
         Else
             Select Case FileType '//種類別にデータ抽出に使うSQL文を作成（対象設定されている場合）
 
-                Case Odbc.Access, Odbc.Excel
+                Case DatabaseType.Access2000, DatabaseType.Access2007
                     ' This export counts every code on the chart date. It has neither the > 110
                     ' bound nor the setting-ID condition used on screen, and the rows are not
                     ' ordered.
@@ -423,25 +426,25 @@ Public Class ChartGroup
                     Else
                         strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE (([" & RFMDateField & "]=#" & dtmChartDate & "#) AND (" & strALL & ")) GROUP BY [" & RFMField2 & "]"
                     End If
-                Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
+                Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                     If strALL = "" Then
                         strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE ([" & RFMDateField & "]='" & dtmChartDate & "') GROUP BY [" & RFMField2 & "]"
                     Else
                         strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE (([" & RFMDateField & "]='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY [" & RFMField2 & "]"
                     End If
-                Case Odbc.odbcSqlServer05
+                Case DatabaseType.Oracle
                     If strALL = "" Then
                         strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "') GROUP BY " & RFMField2
                     Else
                         strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY " & RFMField2
                     End If
-                Case Odbc.odbcPostgr, Odbc.Npgsql
+                Case DatabaseType.MySqlOdbc, DatabaseType.Npgsql
                     If strALL = "" Then
                         strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "') GROUP BY " & RFMField2
                     Else
                         strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY " & RFMField2
                     End If
-                Case Odbc.FileMaker9, Odbc.FileMaker10
+                Case DatabaseType.FileMaker9, DatabaseType.FileMaker10
                     If strALL = "" Then
                         strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "') GROUP BY " & RFMField2
                     Else
@@ -485,7 +488,7 @@ Public Class ChartGroup
 
         Try
             ' データセットに情報を格納する
-            If FileType = Odbc.odbcPostgr Then
+            If FileType = DatabaseType.MySqlOdbc Then
                 cmd = New OdbcDataAdapter(strSQL, CNN)
             Else
                 cmd = New OleDbDataAdapter(strSQL, CNN)
@@ -538,7 +541,7 @@ Public Class ChartGroup
         ds = New DataSet("Result")
 
         '■データベースを開く
-        If FileType = Odbc.odbcPostgr Then
+        If FileType = DatabaseType.MySqlOdbc Then
             CNN = New OdbcConnection(setConnectionString)
         Else
             CNN = New OleDbConnection(setConnectionString)
@@ -571,18 +574,18 @@ Public Class ChartGroup
             '出力フラグが「1」(全件出力)の時
 
             Select Case FileType '//種類別にデータ抽出に使うSQL文を作成
-                Case Odbc.Access, Odbc.Excel
+                Case DatabaseType.Access2000, DatabaseType.Access2007
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
-                Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
+                Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                     strSQL = "SELECT [" & RFMField & "],COUNT(*) FROM [" & MainTableName & "] GROUP BY [" & RFMField & "] Having ((([" & RFMField & "]) > 110))"
-                Case Odbc.odbcSqlServer05, Odbc.odbcPostgr, Odbc.Npgsql, Odbc.FileMaker9, Odbc.FileMaker10
+                Case DatabaseType.Oracle, DatabaseType.MySqlOdbc, DatabaseType.Npgsql, DatabaseType.FileMaker9, DatabaseType.FileMaker10
                     strSQL = "SELECT " & RFMField & ",COUNT(*) FROM " & MainTableName & " GROUP BY " & RFMField & " Having (((" & RFMField & ") > 110))"
             End Select
 
         Else
             Select Case FileType '//種類別にデータ抽出に使うSQL文を作成
 
-                Case Odbc.Access, Odbc.Excel
+                Case DatabaseType.Access2000, DatabaseType.Access2007
                     If strALL = "" Then
                         ' The exported trend covers every analysis date in the table and has no
                         ' setting-ID condition, unlike the on-screen trend.
@@ -595,7 +598,7 @@ Public Class ChartGroup
 
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     End If
-                Case Odbc.odbcMySQL41, Odbc.odbcMySQL5
+                Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                     If strALL = "" Then
                         ' The same digit arithmetic as the on-screen query: 345 gives R=3, F=4,
                         ' M=5.
@@ -605,7 +608,7 @@ Public Class ChartGroup
 
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     End If
-                Case Odbc.odbcSqlServer05
+                Case DatabaseType.Oracle
                     If strALL = "" Then
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     Else
@@ -613,7 +616,7 @@ Public Class ChartGroup
 
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     End If
-                Case Odbc.odbcPostgr, Odbc.Npgsql
+                Case DatabaseType.MySqlOdbc, DatabaseType.Npgsql
                     If strALL = "" Then
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     Else
@@ -621,7 +624,7 @@ Public Class ChartGroup
 
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     End If
-                Case Odbc.FileMaker9, Odbc.FileMaker10
+                Case DatabaseType.FileMaker9, DatabaseType.FileMaker10
                     If strALL = "" Then
                         strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     Else
@@ -663,7 +666,7 @@ Public Class ChartGroup
 
         Try
             ' データセットに情報を格納する
-            If FileType = Odbc.odbcPostgr Then
+            If FileType = DatabaseType.MySqlOdbc Then
                 cmd = New OdbcDataAdapter(strSQL, CNN)
             Else
                 cmd = New OleDbDataAdapter(strSQL, CNN)
