@@ -36,7 +36,6 @@ Partial Friend Class AnalysisRule
 	Public Function setdbConnectionString() As String
 		
 		Dim strTmp As String = ""
-		Dim welldone As String
 		' With Option Strict Off, the text is compared numerically against each case. Non-numeric
 		' text throws, and a number with no matching case returns an empty string.
 		Select Case dbFileType.Text
@@ -58,18 +57,15 @@ Partial Friend Class AnalysisRule
 			Case 40
             strTmp = "dsn=" & Trim(dbServerName.Text) & ";UID=" & dbUserID.Text & ";PWD=" & dbFilePasswd.Text & ";"
 		End Select
-		welldone = strTmp
-		setdbConnectionString = welldone
+		setdbConnectionString = strTmp
 	End Function
 	
 	Public Function setdbConnectionStringORA() As String
 		Dim strTmp As String = ""
-		Dim welldone As String
         ' This builds the same single-quoted Oracle string as case 30 of setdbConnectionString,
         ' but with the MSDAORA provider.
         strTmp = "Provider=MSDAORA.1;Data Source='" & dbServerName.Text & "';User ID='" & dbUserID.Text & "';Password='" & dbFilePasswd.Text & "'"
-		welldone = strTmp
-		setdbConnectionStringORA = welldone
+		setdbConnectionStringORA = strTmp
 	End Function
 	
 	Private Sub borderF4_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles borderF4.TextChanged

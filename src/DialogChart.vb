@@ -154,7 +154,7 @@ Public Class DialogChart
                 dt3 = dt3.ToString("yyyy/MM/dd")
                 ' Start then end: OKButton_Click reads the start from Text and the end from
                 ' SubItems(1), so this order must match.
-                T = New String() {CStr(CStr(dt2)), CStr(CStr(dt3))}
+                T = New String() {CStr(dt2), CStr(dt3)}
                 ListView2.Items.Add(New ListViewItem(T))
             End While
             datareader.Close()
