@@ -20,7 +20,7 @@ Module Module1
     Public targetRule As String                                                 ' 分析対象のルール保存ファイル名
     Public OpenFlag As Short                                                    ' 開始モード設定フラグ('0':初期値、'1':簡易モード、'0':通常モード)
 
-    ' H22.4.13 issue 91 bit30 ユーザー保存
+    ' H22.4.13 bit30 ユーザー保存
     Public RegUserName As String
     Public Cid As Integer
     Public RegGroupName As String
@@ -444,12 +444,12 @@ Module Module1
                         dbServerName(k) = ""
                         dbDatabaseName(k) = ""
                         dbUserID(k) = ""
-                        OutputTable1(k) = "0"                       ' H23.1.14 issue121 "" -> "0" に修正
-                        OutputTable2(k) = "0"                       ' H23.1.14 issue121 "" -> "0" に修正
+                        OutputTable1(k) = "0"                       ' H23.1.14 "" -> "0" に修正
+                        OutputTable2(k) = "0"                       ' H23.1.14 "" -> "0" に修正
                         OutputTable1b(k) = "0"
                         OutputTable2b(k) = "0"
                         StartDate(k) = ""
-                        UseSelectField(k) = "0"                     ' H23.1.14 issue121 "" -> "0" に修正
+                        UseSelectField(k) = "0"                     ' H23.1.14 "" -> "0" に修正
 
                         dbMainTableName(k) = ""
                         dbSubTableName(k) = ""
@@ -666,7 +666,7 @@ Module Module1
             ' Same provider as type 20, but it logs in with UserID and FilePasswd instead of
             ' integrated security.
             Case 21                                             ' SQL Server 2000
-                ' issue120 H23.1.11 分析対象DBの初期接続時にエラーが発生する
+                ' H23.1.11 分析対象DBの初期接続時にエラーが発生する
                 retstr = "PROVIDER=SQLOLEDB;Data Source=" & Trim(ServerName) & ";Initial catalog=" & Trim(DatabaseName) & ";User ID=" & UserID & ";Password=" & FilePasswd & ";"
             ' Unlike the other cases, ServerName, UserID and FilePasswd are wrapped in single
             ' quotes and are not trimmed.

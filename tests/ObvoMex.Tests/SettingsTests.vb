@@ -1,4 +1,4 @@
-' Analysis settings (issue 4): the setting list (AnalysisList) and editor (AnalysisRule) opened from
+' Analysis settings: the setting list (AnalysisList) and editor (AnalysisRule) opened from
 ' 設定 > 分析設定, the rank grid a(,,,slot) that belongs to each setting, and the choice in SelectRule
 ' that loads a setting into the globals.
 Imports System.Reflection
