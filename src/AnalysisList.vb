@@ -372,9 +372,9 @@ Public Class AnalysisList
         Call ClassRegistry.setRuleValue()
 
         TopMain.SelectRule.Items.Clear()
-        ' This loop scans a fixed range of 0 to 20 rather than RuleCount, and it does not stop at
+        ' This loop scans a fixed range of 0 to ARRAY_MAX rather than RuleCount, and it does not stop at
         ' the first empty name.
-        For i = 0 To 20
+        For i = 0 To ARRAY_MAX
             ' Only entries whose check value is "0" are offered in the main window. This dialog
             ' labels every value other than 1 as complete. Because And does not short-circuit,
             ' RuleDataCheck(i) is read even when the name is empty.

@@ -685,8 +685,8 @@ Module ClassRegistry
         Dim regKeyName As String
         Dim i As Short
 
-        ' The bound 20 here and in getRuleValue must stay equal.
-        For i = 0 To 20
+        ' The bound here and in getRuleValue is ARRAY_MAX, the last rule slot.
+        For i = 0 To ARRAY_MAX
 
             '-- レジストリキー名 --
             regKeyName = conRegKey & "\Rule" & i
@@ -1107,7 +1107,7 @@ Module ClassRegistry
         Dim regKeyName As String
         Dim i As Short
 
-        For i = 0 To 20
+        For i = 0 To ARRAY_MAX
 
             '-- レジストリキー名 --
             regKeyName = conRegKey & "\Rule" & i
