@@ -322,8 +322,8 @@ Partial Friend Class TopMain
         Cmd1.ExecuteNonQuery()
 
         Finally
-        ' 回転の場所を解除する
-        Cnct1.Close()
+            ' 回転の場所を解除する
+            Cnct1.Close()
         End Try
         ' The cursor is reset only after the statements have run, so this line is not reached if
         ' one of them throws.
