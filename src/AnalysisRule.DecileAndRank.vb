@@ -20,8 +20,8 @@ Partial Friend Class AnalysisRule
 
 	Private Sub RankClearButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RankClearButton.Click
 
-		' Only Cancel stops the clear; both Yes and No go on to RankClear.
-		If MessageBox.Show("現在のランク設定を全てクリアしてよろしいですか", _AssemblyName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Cancel Then
+		' Only Yes goes on to RankClear. No and Cancel both stop here.
+		If MessageBox.Show("現在のランク設定を全てクリアしてよろしいですか", _AssemblyName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
 			Exit Sub
 		End If
 

@@ -92,10 +92,12 @@ Public Class SettingsTests
                                  r.RankSampleButton.PerformClick()
                                  ClickCell(r, r.Option1, 111)
                                  r.RankSampleButton.PerformClick()
+                                 r.RankClearButton.PerformClick()
                                  r.OK_Button.PerformClick()
                              End Sub))
             d.Answer(DialogResult.Yes)      ' サンプル設定に変更してよろしいですか
             d.Answer(DialogResult.No)       ' the same again, refused: 111 keeps the clicked rank
+            d.Answer(DialogResult.No)       ' 全てクリアしてよろしいですか, refused: the grid stays
             d.Answer(DialogResult.Yes)      ' 設定が完了していませんが、この状態で保存しますか
             main.mnuSetRule.PerformClick()
             Assert.Equal(0, d.Pending)
