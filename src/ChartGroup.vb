@@ -418,37 +418,36 @@ Public Class ChartGroup
             Select Case FileType '//種類別にデータ抽出に使うSQL文を作成（対象設定されている場合）
 
                 Case DatabaseType.Access2000, DatabaseType.Access2007
-                    ' This export counts every code on the chart date. It has neither the > 110
-                    ' bound nor the setting-ID condition used on screen, and the rows are not
-                    ' ordered.
+                    ' This export counts every code of this setting on the chart date. It lacks
+                    ' the > 110 bound used on screen, and the rows are not ordered.
                     If strALL = "" Then
-                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE ([" & RFMDateField & "]=#" & dtmChartDate & "#) GROUP BY [" & RFMField2 & "]"
+                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE ([" & RFMDateField & "]=#" & dtmChartDate & "# AND " & RFMSettingIDField & "=?) GROUP BY [" & RFMField2 & "]"
                     Else
-                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE (([" & RFMDateField & "]=#" & dtmChartDate & "#) AND (" & strALL & ")) GROUP BY [" & RFMField2 & "]"
+                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE (([" & RFMDateField & "]=#" & dtmChartDate & "#) AND (" & strALL & ") AND " & RFMSettingIDField & "=?) GROUP BY [" & RFMField2 & "]"
                     End If
                 Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                     If strALL = "" Then
-                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE ([" & RFMDateField & "]='" & dtmChartDate & "') GROUP BY [" & RFMField2 & "]"
+                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE ([" & RFMDateField & "]='" & dtmChartDate & "' AND " & RFMSettingIDField & "=?) GROUP BY [" & RFMField2 & "]"
                     Else
-                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE (([" & RFMDateField & "]='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY [" & RFMField2 & "]"
+                        strSQL = "SELECT [" & RFMField2 & "],COUNT(*) AS 顧客数 FROM [" & RFMTableName & "] WHERE (([" & RFMDateField & "]='" & dtmChartDate & "') AND (" & strALL & ") AND " & RFMSettingIDField & "=?) GROUP BY [" & RFMField2 & "]"
                     End If
                 Case DatabaseType.Oracle
                     If strALL = "" Then
-                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "') GROUP BY " & RFMField2
+                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND " & RFMSettingIDField & "=?) GROUP BY " & RFMField2
                     Else
-                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY " & RFMField2
+                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ") AND " & RFMSettingIDField & "=?) GROUP BY " & RFMField2
                     End If
                 Case DatabaseType.MySqlOdbc, DatabaseType.Npgsql
                     If strALL = "" Then
-                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "') GROUP BY " & RFMField2
+                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND " & RFMSettingIDField & "=?) GROUP BY " & RFMField2
                     Else
-                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY " & RFMField2
+                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ") AND " & RFMSettingIDField & "=?) GROUP BY " & RFMField2
                     End If
                 Case DatabaseType.FileMaker9, DatabaseType.FileMaker10
                     If strALL = "" Then
-                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "') GROUP BY " & RFMField2
+                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND " & RFMSettingIDField & "=?) GROUP BY " & RFMField2
                     Else
-                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ")) GROUP BY " & RFMField2
+                        strSQL = "SELECT " & RFMField2 & ",COUNT(*) AS 顧客数 FROM " & RFMTableName & " WHERE ((" & RFMDateField & "='" & dtmChartDate & "') AND (" & strALL & ") AND " & RFMSettingIDField & "=?) GROUP BY " & RFMField2
                     End If
             End Select
         End If
@@ -493,6 +492,12 @@ Public Class ChartGroup
             Else
                 cmd = New OleDbDataAdapter(strSQL, CNN)
             End If
+            ' Each ? in the query stands for the setting ID.
+            For i = 1 To strSQL.Split("?"c).Length - 1
+                Dim prmCid As DbParameter = cmd.SelectCommand.CreateParameter()
+                prmCid.Value = Cid
+                cmd.SelectCommand.Parameters.Add(prmCid)
+            Next
             cmd.Fill(ds, "Result")
 
             ' ファイルが有った場合は削除する
@@ -587,50 +592,50 @@ Public Class ChartGroup
 
                 Case DatabaseType.Access2000, DatabaseType.Access2007
                     If strALL = "" Then
-                        ' The exported trend covers every analysis date in the table and has no
-                        ' setting-ID condition, unlike the on-screen trend.
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M From " & RFMTableName & " GROUP BY [" & RFMDateField & "] ORDER BY [" & RFMDateField & "];"
+                        ' The exported trend covers every analysis date of this setting, as the
+                        ' on-screen trend does.
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=? GROUP BY [" & RFMDateField & "] ORDER BY [" & RFMDateField & "];"
 
                     Else
-                        ' Same customer subquery as on screen, without the setting-ID condition.
-                        ' The trend that follows averages only these customers across all dates.
-                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "=#" & dtmChartDate & "# AND (" & strALL & "))"
+                        ' Same customer subquery as on screen. The trend that follows averages
+                        ' only these customers across all dates.
+                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "=#" & dtmChartDate & "# AND (" & strALL & ") AND " & RFMSettingIDField & "=?)"
 
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(Left(" & RFMField2 & ",1)),3) AS R, ROUND(Avg(Mid(" & RFMField2 & ",2,1)),3) AS F, ROUND(Avg(Right(" & RFMField2 & ",1)),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=? AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     End If
                 Case DatabaseType.SqlServerNT, DatabaseType.SqlServerAuth
                     If strALL = "" Then
                         ' The same digit arithmetic as the on-screen query: 345 gives R=3, F=4,
                         ' M=5.
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY [" & RFMDateField & "] ORDER BY [" & RFMDateField & "];"
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=? GROUP BY [" & RFMDateField & "] ORDER BY [" & RFMDateField & "];"
                     Else
-                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & "))"
+                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=?)"
 
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=? AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField & ";"
                     End If
                 Case DatabaseType.Oracle
                     If strALL = "" Then
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     Else
-                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & "))"
+                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=?)"
 
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=? AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     End If
                 Case DatabaseType.MySqlOdbc, DatabaseType.Npgsql
                     If strALL = "" Then
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     Else
-                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & "))"
+                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=?)"
 
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=? AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     End If
                 Case DatabaseType.FileMaker9, DatabaseType.FileMaker10
                     If strALL = "" Then
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M From " & RFMTableName & " WHERE " & RFMSettingIDField & "=? GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     Else
-                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & "))"
+                        strName = "SELECT " & RFMLinkField & " FROM " & RFMTableName & " WHERE (" & RFMDateField & "='" & dtmChartDate & "' AND (" & strALL & ") AND " & RFMSettingIDField & "=?)"
 
-                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
+                        strSQL = "SELECT " & RFMDateField & ", ROUND(Avg(FLOOR((" & RFMField2 & ")*0.01)),3) AS R, ROUND(Avg(FLOOR((" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.01)*100)*0.1)),3) AS F, ROUND(Avg(" & RFMField2 & "-FLOOR(" & RFMField2 & "*0.1)*10),3) AS M FROM " & RFMTableName & " WHERE " & RFMSettingIDField & "=? AND " & RFMLinkField & " IN ( " & strName & " ) GROUP BY " & RFMDateField & " ORDER BY " & RFMDateField
                     End If
             End Select
 
@@ -671,6 +676,12 @@ Public Class ChartGroup
             Else
                 cmd = New OleDbDataAdapter(strSQL, CNN)
             End If
+            ' Each ? in the query stands for the setting ID.
+            For i = 1 To strSQL.Split("?"c).Length - 1
+                Dim prmCid As DbParameter = cmd.SelectCommand.CreateParameter()
+                prmCid.Value = Cid
+                cmd.SelectCommand.Parameters.Add(prmCid)
+            Next
             ' The trend table keeps the order date, R, F, M, and that becomes the column order of
             ' the CSV.
             cmd.Fill(ds, "Result")

@@ -16,7 +16,7 @@ Public Class ChartTests
             Exec(cn, "CREATE TABLE IF NOT EXISTS `分析結果` (`顧客ID` INT, `設定名ID` INT, `分析日` DATE, `RFM値` INT NULL, `ランク値` CHAR( 1 ) NULL)")
             Exec(cn, "INSERT INTO 分析結果 SELECT customer_id, 1, '2026-06-30', rfm_code, 'A' FROM customers WHERE rfm_code IS NOT NULL")
             Exec(cn, "INSERT INTO 分析結果 SELECT customer_id, 1, '2026-12-31', CASE rfm_code WHEN 555 THEN 454 WHEN 343 THEN 343 ELSE 111 END, 'B' FROM customers WHERE rfm_code IS NOT NULL")
-            Exec(cn, "INSERT INTO 分析結果 VALUES (1001, 2, '2026-12-31', 222, 'C')")
+            Exec(cn, "INSERT INTO 分析結果 VALUES (1001, 2, '2026-12-31', 343, 'C')")
             Exec(cn, "CREATE TABLE IF NOT EXISTS `デシル分析結果` (`設定名ID` INT, `分析日` DATE, `期間開始日` DATE NULL, `期間終了日` DATE NULL, `デシル区分` INT NULL, `顧客数` INT NULL, `購買額小計` INT NULL, `構成比率` DOUBLE NULL, `累積比率` DOUBLE NULL)")
             Exec(cn, "INSERT INTO デシル分析結果 VALUES " & String.Join(",", Enumerable.Range(1, 10).Select(
                  Function(z) String.Format("(1, '2027-01-05', '2026-01-01', '2026-12-31', {0}, 6, {1}, {2}, 0)", z, 1000 * (11 - z), 2 * (11 - z)))))
@@ -87,6 +87,7 @@ Public Class ChartTests
     <Fact>
     Public Sub ChartGroupBarsTheCodesOnTheChartDateAndTheTrendOfThatGroup()
         b(454) = 1 : b(343) = 1
+        OutputFlag = 2 : StateRFM = 1 : StateDecile = 0      ' results to the RFM table only
         dtmChartDate = Dates(1)
         Using f As New ChartGroup
             Open(f)
@@ -99,6 +100,20 @@ Public Class ChartTests
             Assert.Equal({d(0) & "=3.667", d(1) & "=3.333"}, Points(f.ChartR)(0))
             Assert.Equal({d(0) & "=4.333", d(1) & "=4.333"}, Points(f.ChartF)(0))
             Assert.Equal({d(0) & "=3.667", d(1) & "=3.333"}, Points(f.ChartM)(0))
+            ' Both exports keep to setting 1, as the screen does.
+            Dim csv = Path.Combine(Path.GetTempPath(), "i21-group.csv")
+            File.Delete(csv)
+            Using driver As New ModalDriver
+                driver.Then_(Sub(x) SaveAs(x, csv)).Answer(DialogResult.OK)
+                f.mnuCountCsv_Click(Nothing, EventArgs.Empty)
+                Assert.Equal({"RFM値,顧客数", "343,20", "454,10"}, File.ReadAllLines(csv, Text.Encoding.GetEncoding("shift-jis")))
+                File.Delete(csv)
+                driver.Then_(Sub(x) SaveAs(x, csv)).Answer(DialogResult.OK)
+                f.mnuChangeCsv_Click(Nothing, EventArgs.Empty)
+                Assert.Equal({"R,F,M", "3.667,4.333,3.667", "3.333,4.333,3.333"},
+                             File.ReadAllLines(csv, Text.Encoding.GetEncoding("shift-jis")).Select(Function(l) l.Substring(l.IndexOf(","c) + 1)))
+            End Using
+            File.Delete(csv)
         End Using
     End Sub
 
